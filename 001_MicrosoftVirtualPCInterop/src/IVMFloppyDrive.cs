@@ -22,5 +22,9 @@ namespace Microsoft.VirtualPC.Interop
         void AttachHostDrive([In, MarshalAs(UnmanagedType.BStr)] string driveLetter);
         [DispId(0x60020004), MethodImpl(MethodImplOptions.InternalCall)]
         void ReleaseHostDrive();
+        int DriveNumber { get; }
+        VMFloppyDriveAttachmentType Attachment { get; }
+        string ImageFile { get; }
+        string HostDriveLetter { get; }
     }
 }

@@ -27,5 +27,19 @@ namespace Microsoft.VirtualPC.Interop
         [DispId(0x60020003), MethodImpl(MethodImplOptions.InternalCall)]
         [return: MarshalAs(UnmanagedType.Interface)]
         VMTask Convert([In, MarshalAs(UnmanagedType.BStr)] string convertedDiskImagePath, [In, ComAliasName("Microsoft.VirtualPC.Interop.VMHardDiskType")] VMHardDiskType convertedDiskImageType);
+        string File { get; }
+        /// <summary>
+        /// Bytes that the file takes on the host.
+        /// </summary>
+        long SizeOnHost { get; }
+        /// <summary>
+        /// Bytes of the disk as the guest sees it.
+        /// </summary>
+        long SizeInGuest { get; }
+        VMHardDiskType Type { get; }
+        /// <summary>
+        /// The parent of a differencing disk; null for the other types.
+        /// </summary>
+        VMHardDisk Parent { get; }
     }
 }

@@ -15,5 +15,8 @@ namespace Microsoft.VirtualPC.Interop
         /// </summary>
         [MethodImpl(MethodImplOptions.InternalCall), DispId(0x60020002)]
         void SetBusLocation([In] int vmBusNumber, [In] int vmDeviceNumber);
+        int BusNumber { get; }
+        int DeviceNumber { get; }
+        VMHardDisk HardDisk { get; }
     }
 }

@@ -12,5 +12,9 @@ namespace Microsoft.VirtualPC.Interop
     {
         [TypeLibFunc(TypeLibFuncFlags.FRestricted | TypeLibFuncFlags.FHidden), MethodImpl(MethodImplOptions.InternalCall), DispId(0x60020000)]
         void _ID([Out] out int portID);
+        /// <summary>
+        /// The host port that the port is connected to, such as "LPT1"; "" disconnects it.
+        /// </summary>
+        string Name { get; set; }
     }
 }

@@ -183,5 +183,42 @@ namespace Microsoft.VirtualPC.Interop
 		[DispId(1610743876)]
 		[MethodImpl(MethodImplOptions.InternalCall)]
 		void StartCommunicationChannel([In] [ComAliasName("Microsoft.VirtualPC.Interop.VMEndpointType")] VMEndpointType inHostEndpointType, [MarshalAs(UnmanagedType.BStr)] [In] string inHostEndPointName, [In] [ComAliasName("Microsoft.VirtualPC.Interop.VMEndpointType")] VMEndpointType inGuestEndpointType, [MarshalAs(UnmanagedType.BStr)] [In] string inGuestEndpointName);
+
+		VMAccountant Accountant { get; }
+		/// <summary>
+		/// The kind of device in each IDE slot, bus * 2 + device: 0 none, 1 hard disk, 2 DVD drive.
+		/// </summary>
+		object AttachedDriveTypes { get; }
+		string BaseBoardSerialNumber { get; set; }
+		string BIOSGUID { get; set; }
+		string BIOSSerialNumber { get; set; }
+		string ChassisAssetTag { get; set; }
+		string ChassisSerialNumber { get; set; }
+		string ConfigID { get; }
+		VMDisplay Display { get; }
+		IVMDVDDriveCollection DVDROMDrives { get; }
+		string File { get; }
+		IVMFloppyDriveCollection FloppyDrives { get; }
+		VMGuestOS GuestOS { get; }
+		IVMHardDiskConnectionCollection HardDiskConnections { get; }
+		bool Has3DNow { get; }
+		bool HasMMX { get; }
+		bool HasSSE { get; }
+		bool HasSSE2 { get; }
+		VMKeyboard Keyboard { get; }
+		int Memory { get; set; }
+		VMMouseDevice Mouse { get; }
+		string Name { get; set; }
+		IVMNetworkAdapterCollection NetworkAdapters { get; }
+		string Notes { get; set; }
+		IVMParallelPortCollection ParallelPorts { get; }
+		int ProcessorSpeed { get; }
+		string RdpPipeName { get; }
+		string SavedStateFilePath { get; }
+		IVMSerialPortCollection SerialPorts { get; }
+		VMShutdownAction ShutdownActionOnQuit { get; set; }
+		VMVMState State { get; }
+		bool Undoable { get; set; }
+		VMUndoAction UndoAction { get; set; }
 	}
 }

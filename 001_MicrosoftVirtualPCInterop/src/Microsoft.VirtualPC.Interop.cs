@@ -849,6 +849,11 @@ namespace Microsoft.VirtualPC.Interop
   void AttachHostDrive([MarshalAs(UnmanagedType.BStr), In] string driveLetter);
   [DispId(0x60020007), MethodImpl(MethodImplOptions.InternalCall)]
   void ReleaseHostDrive();
+  int BusNumber { get; }
+  int DeviceNumber { get; }
+  VMDVDDriveAttachmentType Attachment { get; }
+  string ImageFile { get; }
+  string HostDriveLetter { get; }
  }
  [ComImport, Guid("BC86E297-E55F-4742-9614-AD11D3131F68"), TypeLibType(TypeLibTypeFlags.FDual | TypeLibTypeFlags.FDispatchable)]
  public interface IVMDVDDriveCollection : System.Collections.IEnumerable

@@ -36,5 +36,19 @@ namespace Microsoft.VirtualPC.Interop {
         [MethodImpl(MethodImplOptions.InternalCall)]
         [DispId(1610743811)]
         public virtual extern void AttachImage([In(), MarshalAs(UnmanagedType.BStr)] string imagePath);
+        
+        public virtual extern int BusNumber { [MethodImpl(MethodImplOptions.InternalCall)] get; }
+        
+        public virtual extern int DeviceNumber { [MethodImpl(MethodImplOptions.InternalCall)] get; }
+        
+        public virtual extern VMDVDDriveAttachmentType Attachment { [MethodImpl(MethodImplOptions.InternalCall)] get; }
+        
+        public virtual extern string ImageFile { [MethodImpl(MethodImplOptions.InternalCall)] get; }
+        
+        public virtual extern string HostDriveLetter { [MethodImpl(MethodImplOptions.InternalCall)] get; }
+        
+        public virtual extern event IVMDVDDriveEvents_OnMediaInsertEventHandler OnMediaInsert;
+        
+        public virtual extern event IVMDVDDriveEvents_OnMediaEjectEventHandler OnMediaEject;
     }
 }

@@ -29,5 +29,17 @@ namespace Microsoft.VirtualPC.Interop {
         [MethodImpl(MethodImplOptions.InternalCall)]
         [DispId(1610743812)]
         public virtual extern void ReleaseHostDrive();
+        
+        public virtual extern int DriveNumber { [MethodImpl(MethodImplOptions.InternalCall)] get; }
+        
+        public virtual extern VMFloppyDriveAttachmentType Attachment { [MethodImpl(MethodImplOptions.InternalCall)] get; }
+        
+        public virtual extern string ImageFile { [MethodImpl(MethodImplOptions.InternalCall)] get; }
+        
+        public virtual extern string HostDriveLetter { [MethodImpl(MethodImplOptions.InternalCall)] get; }
+        
+        public virtual extern event IVMFloppyDriveEvents_OnMediaInsertEventHandler OnMediaInsert;
+        
+        public virtual extern event IVMFloppyDriveEvents_OnMediaEjectEventHandler OnMediaEject;
     }
 }

@@ -34,5 +34,15 @@ namespace Microsoft.VirtualPC.Interop {
         [DispId(1610743810)]
         [return: MarshalAs(UnmanagedType.Interface)]
         public virtual extern VMTask Compact();
+        
+        public virtual extern string File { [MethodImpl(MethodImplOptions.InternalCall)] get; }
+        
+        public virtual extern long SizeOnHost { [MethodImpl(MethodImplOptions.InternalCall)] get; }
+        
+        public virtual extern long SizeInGuest { [MethodImpl(MethodImplOptions.InternalCall)] get; }
+        
+        public virtual extern VMHardDiskType Type { [MethodImpl(MethodImplOptions.InternalCall)] get; }
+        
+        public virtual extern VMHardDisk Parent { [MethodImpl(MethodImplOptions.InternalCall)] get; }
     }
 }

@@ -15,5 +15,11 @@ namespace Microsoft.VirtualPC.Interop {
         [MethodImpl(MethodImplOptions.InternalCall)]
         [DispId(1610743810)]
         public virtual extern void SetBusLocation([In()] int vmBusNumber, [In()] int vmDeviceNumber);
+        
+        public virtual extern int BusNumber { [MethodImpl(MethodImplOptions.InternalCall)] get; }
+        
+        public virtual extern int DeviceNumber { [MethodImpl(MethodImplOptions.InternalCall)] get; }
+        
+        public virtual extern VMHardDisk HardDisk { [MethodImpl(MethodImplOptions.InternalCall)] get; }
     }
 }

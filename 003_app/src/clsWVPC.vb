@@ -430,7 +430,7 @@ Public Class clsWVPC
             ' name. Anything else is compared as a number and used as a position. A key that
             ' selects nothing keeps the network last returned.
             If index.GetType().ToString() = "System.String" Then
-                If cls.Nz(index, "") <> "" Then
+                If VisualBasicHelpers.ValueOrDefault(index, "") <> "" Then
                     _vmVirtualNetwork = _vmVirtualPC.FindVirtualNetwork(index)
                 End If
             ElseIf index > 0 Then
@@ -731,7 +731,7 @@ Public Class clsWVPC
             ' captured by clsWVPC.New. A key that selects nothing leaves the shared
             ' _vmVirtualMachine unchanged, and the block below then re-reads that earlier machine.
             If Index.GetType().ToString() = "System.String" Then
-                If cls.Nz(Index, "") <> "" Then
+                If VisualBasicHelpers.ValueOrDefault(Index, "") <> "" Then
                     _vmVirtualMachine = _vmVirtualPC.FindVirtualMachine(Index)
                 End If
             ElseIf Index > 0 Then

@@ -69,10 +69,10 @@ Public Class frmCreateFloppyDiskImage
     Private Sub btnNext_Click(sender As Object, e As EventArgs) Handles btnNext.Click
         Select Case intCurIdx
             Case 1 '入力
-                If cls.Nz(txtFile.Text, "") = "" Then
+                If VisualBasicHelpers.ValueOrDefault(txtFile.Text, "") = "" Then
                     errFile.SetError(txtFile, "入力してください。")
                 End If
-                If cls.Nz(txtPath.Text, "") = "" Then
+                If VisualBasicHelpers.ValueOrDefault(txtPath.Text, "") = "" Then
                     errFile.SetError(txtPath, "入力してください。")
                 End If
                 If My.Computer.FileSystem.DirectoryExists(txtPath.Text) = False Then
@@ -225,12 +225,12 @@ Public Class frmCreateFloppyDiskImage
     ''' ファイル名のチェック
     ''' </summary>
     Private Sub txtFile_Validated(sender As Object, e As EventArgs) Handles txtFile.Validated
-        If cls.Nz(sender.Text, "") <> "" Then
-            If cls.Valid.IsByteLength(sender.Text, 260) = False Then
+        If VisualBasicHelpers.ValueOrDefault(sender.Text, "") <> "" Then
+            If VisualBasicHelpers.Valid.IsByteLength(sender.Text, 260) = False Then
                 errFile.SetError(sender, "260文字以内にしてください")
                 Exit Sub
             End If
-            If cls.Valid.IsNotInvalidCharFile(sender.Text) = False Then
+            If VisualBasicHelpers.Valid.IsNotInvalidCharFile(sender.Text) = False Then
                 errFile.SetError(sender, "不正な文字(\/:*?""<>|) が入力されています")
                 Exit Sub
             End If
@@ -251,12 +251,12 @@ Public Class frmCreateFloppyDiskImage
     ''' パスのチェック
     ''' </summary>
     Private Sub txtPath_Validated(sender As Object, e As EventArgs) Handles txtPath.Validated
-        If cls.Nz(sender.Text, "") <> "" Then
-            If cls.Valid.IsByteLength(sender.Text, 260) = False Then
+        If VisualBasicHelpers.ValueOrDefault(sender.Text, "") <> "" Then
+            If VisualBasicHelpers.Valid.IsByteLength(sender.Text, 260) = False Then
                 errFile.SetError(sender, "260文字以内にしてください")
                 Exit Sub
             End If
-            If cls.Valid.IsNotInvalidCharPath(sender.Text) = False Then
+            If VisualBasicHelpers.Valid.IsNotInvalidCharPath(sender.Text) = False Then
                 errFile.SetError(sender, "不正な文字(\/:*?""<>|) が入力されています")
                 Exit Sub
             End If

@@ -49,7 +49,7 @@ Partial Public Class frmMain
 			For Each item In cmbVM.Items
 				' A saved name takes precedence. If it is no longer in the list, nothing is
 				' selected and there is no fallback to the default name.
-				If cls.Nz(strVM, "") <> "" Then
+				If VisualBasicHelpers.ValueOrDefault(strVM, "") <> "" Then
 					If item.ToString = strVM Then
 						cmbVM.SelectedItem = item.ToString
 						Exit For
@@ -70,7 +70,7 @@ Partial Public Class frmMain
 	''' </summary>
 	Private Sub cmbVM_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmbVM.SelectedIndexChanged
 		Dim wvpc As New clsWVPC
-		Dim strVM As String = cls.Nz(cmbVM.Text, "")
+		Dim strVM As String = VisualBasicHelpers.ValueOrDefault(cmbVM.Text, "")
 		Dim vmVM As clsWVPC._VirtualMachineEx = wvpc.VM(strVM)
 		Call VM_GetState(vmVM)					'仮想マシンの状態を取得
 		Call IDE_GetState(vmVM)					'IDE接続先設定 (何も接続されてない、ハードディスク、DVD) を取得
@@ -92,7 +92,7 @@ Partial Public Class frmMain
 			Exit Sub
 		End If
 		Dim wvpc As New clsWVPC
-		Dim strVM As String = cls.Nz(cmbVM.Text, "")
+		Dim strVM As String = VisualBasicHelpers.ValueOrDefault(cmbVM.Text, "")
 		Dim vmVM As clsWVPC._VirtualMachineEx = wvpc.VM(strVM)
 		Call IDE_Apply(vmVM)					'IDE接続変更適用
 		Call CD_Apply(vmVM)						'DVD接続変更適用
@@ -117,14 +117,14 @@ Partial Public Class frmMain
 		Dim strFDFile() As String
 		frmCreateFloppyDiskImage.ShowDialog()	'フロッピーイメージ作成フォームを開く
 		'フロッピーイメージファイル一覧が登録されているか？
-		If cls.Nz(My.Settings.FD_FileList, "") <> "" Then
+		If VisualBasicHelpers.ValueOrDefault(My.Settings.FD_FileList, "") <> "" Then
 			FD_cmbImg.Items.Clear()
 			strFDFile = Split(My.Settings.FD_FileList, ";")
 			Dim i As Integer
 			' Empty entries are skipped, so a trailing separator is harmless. For example,
 			' "A.vfd;b.vfd;" yields the two items "a.vfd" and "b.vfd".
 			For i = LBound(strFDFile) To UBound(strFDFile)
-				If cls.Nz(strFDFile(i), "") <> "" Then
+				If VisualBasicHelpers.ValueOrDefault(strFDFile(i), "") <> "" Then
 					FD_cmbImg.Items.Add(strFDFile(i).ToLower)
 				End If
 			Next
@@ -194,7 +194,7 @@ Partial Public Class frmMain
 				' The lookup depends on the naming pattern page "pgeIDEn" holding combo
 				' "IDEn_cmbDevice". Renaming either control breaks it.
 				Dim strList As String = "IDE" & tabCat.SelectedIndex & "_"
-				cmbDevice = tabCat.TabPages("pge" & cls.Left(strList, 4)).Controls(strList & "cmbDevice")
+				cmbDevice = tabCat.TabPages("pge" & VisualBasicHelpers.Left(strList, 4)).Controls(strList & "cmbDevice")
 				Select Case cmbDevice.SelectedIndex
 					Case 0
 						lblMessage.Text = "仮想マシンに、仮想ハードディスクや仮想 DVD ドライブを接続することができます。" & vbCrLf &
@@ -223,8 +223,8 @@ Partial Public Class frmMain
 		IDE3_cmbDevice.SelectedIndexChanged
 		' All four slot combos share this handler. The slot is taken from the sender's name
 		' prefix, so the panel names must follow the same "IDEn_" pattern.
-		Dim strName As String = cls.Left(CType(sender, ComboBox).Name, 5)
-		Dim tp As TabPage = tabCat.TabPages("pge" & cls.Left(strName, 4))
+		Dim strName As String = VisualBasicHelpers.Left(CType(sender, ComboBox).Name, 5)
+		Dim tp As TabPage = tabCat.TabPages("pge" & VisualBasicHelpers.Left(strName, 4))
 		Dim pnlHD As Panel = tp.Controls(strName & "pnlHD"), pnlCD As Panel = tp.Controls(strName & "pnlCD")
 		Dim cmbDevice As ComboBox = tp.Controls(strName & "cmbDevice")
 		' Both panels share one position, and at most one of them is visible at a time.

@@ -127,7 +127,7 @@ Partial Public Class frmMain
                         ' For slot 0 this finds tab "pgeIDE0" and panel "IDE0_pnlHD". A control
                         ' name that does not follow this scheme gives Nothing, and the next lookup
                         ' throws.
-                        Dim pnlCtrl As Control = tabCat.TabPages("pge" & cls.Left(strPref, 4)).Controls(cls.Left(strPref, 5) & "pnlHD")
+                        Dim pnlCtrl As Control = tabCat.TabPages("pge" & VisualBasicHelpers.Left(strPref, 4)).Controls(VisualBasicHelpers.Left(strPref, 5) & "pnlHD")
                         Dim cmbImg As ComboBox = pnlCtrl.Controls(strPref & "cmbImg")
 
                         ' For example, i = 3 gives bus 1, device 1 and id 3. The id always equals
@@ -155,7 +155,7 @@ Partial Public Class frmMain
                     Case 2
                         strPref = "IDE" & i & "_CD_"
 
-                        Dim pnlCtrl As Control = tabCat.TabPages("pge" & cls.Left(strPref, 4)).Controls(cls.Left(strPref, 5) & "pnlCD")
+                        Dim pnlCtrl As Control = tabCat.TabPages("pge" & VisualBasicHelpers.Left(strPref, 4)).Controls(VisualBasicHelpers.Left(strPref, 5) & "pnlCD")
                         Dim cmbImg As ComboBox = pnlCtrl.Controls(strPref & "cmbImg")
 
                         intBusN = i \ 2
@@ -189,11 +189,11 @@ Partial Public Class frmMain
 
         ' The first 8 characters of "IDE2_HD_btnImg" are "IDE2_HD_". All the slot's controls are
         ' found from this prefix.
-        Dim strPref As String = cls.Left(CType(sender, Button).Name, 8)
+        Dim strPref As String = VisualBasicHelpers.Left(CType(sender, Button).Name, 8)
         Dim dlgResult As DialogResult = HD_dlgImage.ShowDialog
 
         If dlgResult = Windows.Forms.DialogResult.OK Then
-            Dim pnlCtrl As Control = tabCat.TabPages("pge" & cls.Left(strPref, 4)).Controls(cls.Left(strPref, 5) & "pnlHD")
+            Dim pnlCtrl As Control = tabCat.TabPages("pge" & VisualBasicHelpers.Left(strPref, 4)).Controls(VisualBasicHelpers.Left(strPref, 5) & "pnlHD")
 
             pnlCtrl.Controls(strPref & "cmbImg").Text = HD_dlgImage.FileName
             pnlCtrl = Nothing
@@ -214,11 +214,11 @@ Partial Public Class frmMain
 
         strList = ""
 
-        If cls.Nz(strFullPath, "") <> "" Then
+        If VisualBasicHelpers.ValueOrDefault(strFullPath, "") <> "" Then
             'MRU using HD_FileList
             strFiles = My.Settings.HD_FileList
             For Each strFile In Split(strFiles, ";")
-                If cls.Nz(strFile, "") <> "" Then
+                If VisualBasicHelpers.ValueOrDefault(strFile, "") <> "" Then
                     ' Duplicates are matched without regard to case, so the same file in another
                     ' case is dropped.
                     If strFile.ToLower <> strFullPath.ToLower Then
@@ -233,15 +233,15 @@ Partial Public Class frmMain
         For i As Integer = 0 To 3
             strPref = "IDE" & i & "_HD_"
 
-            Dim pnlCtrl As Control = tabCat.TabPages("pge" & cls.Left(strPref, 4)).Controls(cls.Left(strPref, 5) & "pnlHD")
+            Dim pnlCtrl As Control = tabCat.TabPages("pge" & VisualBasicHelpers.Left(strPref, 4)).Controls(VisualBasicHelpers.Left(strPref, 5) & "pnlHD")
             cmbImg = pnlCtrl.Controls(strPref & "cmbImg")
 
             ' When the list is empty, the combo items are left as they are rather than cleared.
-            If cls.Nz(My.Settings.HD_FileList, "") <> "" Then
+            If VisualBasicHelpers.ValueOrDefault(My.Settings.HD_FileList, "") <> "" Then
                 cmbImg.Items.Clear()
                 strFiles = My.Settings.HD_FileList
                 For Each strFile In Split(strFiles, ";")
-                    If cls.Nz(strFile, "") <> "" Then
+                    If VisualBasicHelpers.ValueOrDefault(strFile, "") <> "" Then
                         cmbImg.Items.Add(strFile.ToLower)
                     End If
                 Next
@@ -266,15 +266,15 @@ Partial Public Class frmMain
         For intId As Integer = 0 To 3
 
             strPref = "IDE" & intId & "_HD_"
-            cmbDevice = tabCat.TabPages("pge" & cls.Left(strPref, 4)).Controls(cls.Left(strPref, 5) & "cmbDevice")
+            cmbDevice = tabCat.TabPages("pge" & VisualBasicHelpers.Left(strPref, 4)).Controls(VisualBasicHelpers.Left(strPref, 5) & "cmbDevice")
 
             If cmbDevice.SelectedIndex = 1 Then
-                pnlCtrl = tabCat.TabPages("pge" & cls.Left(strPref, 4)).Controls(cls.Left(strPref, 5) & "pnlHD")
+                pnlCtrl = tabCat.TabPages("pge" & VisualBasicHelpers.Left(strPref, 4)).Controls(VisualBasicHelpers.Left(strPref, 5) & "pnlHD")
                 radOpt = pnlCtrl.Controls(strPref & "optImg")
                 cmbImg = pnlCtrl.Controls(strPref & "cmbImg")
 
                 If radOpt.Checked = True Then
-                    If cls.Nz(cmbImg.Text, "") <> "" Then
+                    If VisualBasicHelpers.ValueOrDefault(cmbImg.Text, "") <> "" Then
                         If My.Computer.FileSystem.FileExists(cmbImg.Text) = True Then
                             err.SetError(cmbImg, "")
                             blnValid = True
@@ -323,7 +323,7 @@ Partial Public Class frmMain
                 If Not IsNothing(vmVM.HardDiskConnections) Then
                     strPref = "IDE" & j & "_HD_"
 
-                    Dim pnlCtrl As Control = tabCat.TabPages("pge" & cls.Left(strPref, 4)).Controls(cls.Left(strPref, 5) & "pnlHD")
+                    Dim pnlCtrl As Control = tabCat.TabPages("pge" & VisualBasicHelpers.Left(strPref, 4)).Controls(VisualBasicHelpers.Left(strPref, 5) & "pnlHD")
 
                     radOpt = pnlCtrl.Controls(strPref & "optImg")
                     btnImg = pnlCtrl.Controls(strPref & "btnImg")
@@ -357,15 +357,15 @@ Partial Public Class frmMain
                             lblInSz.Text = Format(VHD.SizeInGuest / (1024 * 1024), "#,##0") & " MB"
 
                             Select Case VHD.Type
-                                Case VMHardDiskType.VMHardDiskTypeExpandable
+                                Case VMHardDiskType.vmDiskType_Dynamic
                                     lblHDTy.Text = "可変サイズ"
                                     cmbPrnt.Text = ""
 
-                                Case VMHardDiskType.VMHardDiskTypeFixed
+                                Case VMHardDiskType.vmDiskType_FixedSize
                                     lblHDTy.Text = "固定サイズ"
                                     cmbPrnt.Text = ""
 
-                                Case VMHardDiskType.VMHardDiskTypeDifferencing
+                                Case VMHardDiskType.vmDiskType_Differencing
                                     lblHDTy.Text = "差分"
                                     ' A differencing disk shows its parent's file. The other types
                                     ' clear the parent text.
@@ -378,10 +378,10 @@ Partial Public Class frmMain
                     Next
 
                     ' Slot controls can be edited only while the VM is powered off.
-                    radOpt.Enabled = (vmVM.State = VMVMState.VMVMStatePoweredOff)
-                    radOpt.Enabled = (vmVM.State = VMVMState.VMVMStatePoweredOff)
-                    cmbImg.Enabled = (vmVM.State = VMVMState.VMVMStatePoweredOff) And (cmbImg.Items.Count > 0)
-                    btnImg.Enabled = (vmVM.State = VMVMState.VMVMStatePoweredOff)
+                    radOpt.Enabled = (vmVM.State = VMVMState.vmVMState_TurnedOff)
+                    radOpt.Enabled = (vmVM.State = VMVMState.vmVMState_TurnedOff)
+                    cmbImg.Enabled = (vmVM.State = VMVMState.vmVMState_TurnedOff) And (cmbImg.Items.Count > 0)
+                    btnImg.Enabled = (vmVM.State = VMVMState.vmVMState_TurnedOff)
 
                     pnlCtrl = Nothing
                 Else
@@ -403,9 +403,9 @@ Partial Public Class frmMain
             IDE0_CD_optImg.Click, IDE1_CD_optImg.Click, IDE2_CD_optImg.Click, IDE3_CD_optImg.Click, _
             IDE0_CD_optDrv.Click, IDE1_CD_optDrv.Click, IDE2_CD_optDrv.Click, IDE3_CD_optDrv.Click
 
-        Dim strPref As String = cls.Left(CType(sender, RadioButton).Name, 8)
+        Dim strPref As String = VisualBasicHelpers.Left(CType(sender, RadioButton).Name, 8)
 
-        Dim pnlCtrl As Control = tabCat.TabPages("pge" & cls.Left(strPref, 4)).Controls(cls.Left(strPref, 5) & "pnlCD")
+        Dim pnlCtrl As Control = tabCat.TabPages("pge" & VisualBasicHelpers.Left(strPref, 4)).Controls(VisualBasicHelpers.Left(strPref, 5) & "pnlCD")
 
         Dim radNon As RadioButton = pnlCtrl.Controls(strPref & "optNon")
         Dim radImg As RadioButton = pnlCtrl.Controls(strPref & "optImg")
@@ -431,11 +431,11 @@ Partial Public Class frmMain
     Private Sub CD_btnImg_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles _
         IDE0_CD_btnImg.Click, IDE1_CD_btnImg.Click, IDE2_CD_btnImg.Click, IDE3_CD_btnImg.Click
 
-        Dim strPref As String = cls.Left(CType(sender, Button).Name, 8)
+        Dim strPref As String = VisualBasicHelpers.Left(CType(sender, Button).Name, 8)
         Dim dlgResult As DialogResult = CD_dlgImage.ShowDialog
 
         If dlgResult = Windows.Forms.DialogResult.OK Then
-            Dim pnlCtrl As Control = tabCat.TabPages("pge" & cls.Left(strPref, 4)).Controls(cls.Left(strPref, 5) & "pnlCD")
+            Dim pnlCtrl As Control = tabCat.TabPages("pge" & VisualBasicHelpers.Left(strPref, 4)).Controls(VisualBasicHelpers.Left(strPref, 5) & "pnlCD")
 
             pnlCtrl.Controls(strPref & "cmbImg").Text = CD_dlgImage.FileName
             pnlCtrl = Nothing
@@ -454,11 +454,11 @@ Partial Public Class frmMain
 
         strList = ""
 
-        If cls.Nz(strFullPath, "") <> "" Then
+        If VisualBasicHelpers.ValueOrDefault(strFullPath, "") <> "" Then
             'MRU using CD_FileList
             strFiles = My.Settings.CD_FileList
             For Each strFile In Split(strFiles, ";")
-                If cls.Nz(strFile, "") <> "" Then
+                If VisualBasicHelpers.ValueOrDefault(strFile, "") <> "" Then
                     If strFile.ToLower <> strFullPath.ToLower Then
                         strList = strList & strFile.ToLower & ";"
                     End If
@@ -470,15 +470,15 @@ Partial Public Class frmMain
         For i As Integer = 0 To 3
             strPref = "IDE" & i & "_CD_"
 
-            Dim pnlCtrl As Control = tabCat.TabPages("pge" & cls.Left(strPref, 4)).Controls(cls.Left(strPref, 5) & "pnlCD")
+            Dim pnlCtrl As Control = tabCat.TabPages("pge" & VisualBasicHelpers.Left(strPref, 4)).Controls(VisualBasicHelpers.Left(strPref, 5) & "pnlCD")
             cmbImg = pnlCtrl.Controls(strPref & "cmbImg")
             cmbDrv = pnlCtrl.Controls(strPref & "cmbDrv")
 
-            If cls.Nz(My.Settings.CD_FileList, "") <> "" Then
+            If VisualBasicHelpers.ValueOrDefault(My.Settings.CD_FileList, "") <> "" Then
                 cmbImg.Items.Clear()
                 strFiles = My.Settings.CD_FileList
                 For Each strFile In Split(strFiles, ";")
-                    If cls.Nz(strFile, "") <> "" Then
+                    If VisualBasicHelpers.ValueOrDefault(strFile, "") <> "" Then
                         cmbImg.Items.Add(strFile.ToLower)
                     End If
                 Next
@@ -499,7 +499,7 @@ Partial Public Class frmMain
             For i As Integer = 0 To 3
                 strPref = "IDE" & i & "_CD_"
 
-                Dim pnlCtrl As Control = tabCat.TabPages("pge" & cls.Left(strPref, 4)).Controls(cls.Left(strPref, 5) & "pnlCD")
+                Dim pnlCtrl As Control = tabCat.TabPages("pge" & VisualBasicHelpers.Left(strPref, 4)).Controls(VisualBasicHelpers.Left(strPref, 5) & "pnlCD")
                 cmbDrv = pnlCtrl.Controls(strPref & "cmbDrv")
 
                 cmbDrv.Items.Clear()
@@ -537,10 +537,10 @@ Partial Public Class frmMain
         For intId As Integer = 0 To 3
 
             strPref = "IDE" & intId & "_CD_"
-            cmbDevice = tabCat.TabPages("pge" & cls.Left(strPref, 4)).Controls(cls.Left(strPref, 5) & "cmbDevice")
+            cmbDevice = tabCat.TabPages("pge" & VisualBasicHelpers.Left(strPref, 4)).Controls(VisualBasicHelpers.Left(strPref, 5) & "cmbDevice")
 
             If cmbDevice.SelectedIndex = 2 Then
-                Dim pnlCtrl As Control = tabCat.TabPages("pge" & cls.Left(strPref, 4)).Controls(cls.Left(strPref, 5) & "pnlCD")
+                Dim pnlCtrl As Control = tabCat.TabPages("pge" & VisualBasicHelpers.Left(strPref, 4)).Controls(VisualBasicHelpers.Left(strPref, 5) & "pnlCD")
 
                 Dim radNon As RadioButton = pnlCtrl.Controls(strPref & "optNon")
                 Dim radImg As RadioButton = pnlCtrl.Controls(strPref & "optImg")
@@ -555,7 +555,7 @@ Partial Public Class frmMain
                     blnValid = True
 
                 ElseIf radImg.Checked = True Then
-                    If cls.Nz(cmbImg.Text, "") <> "" Then
+                    If VisualBasicHelpers.ValueOrDefault(cmbImg.Text, "") <> "" Then
                         If My.Computer.FileSystem.FileExists(cmbImg.Text) = True Then
                             err.SetError(cmbImg, "")
                             blnValid = True
@@ -570,7 +570,7 @@ Partial Public Class frmMain
 
                 ElseIf radDrv.Checked = True Then
                     ' A drive only needs non-empty text; it is not checked against the host list.
-                    If cls.Nz(cmbDrv.Text, "") <> "" Then
+                    If VisualBasicHelpers.ValueOrDefault(cmbDrv.Text, "") <> "" Then
                         err.SetError(cmbDrv, "")
                         blnValid = True
                     Else

@@ -24,10 +24,10 @@ Partial Public Class frmMain
                     Dim strName As String = "IDE" & i & "_CD_"
 
                     Dim tabPage As TabPage
-                    tabPage = CType(tabCat.TabPages("pge" & cls.Left(strName, 4)), TabPage)
+                    tabPage = CType(tabCat.TabPages("pge" & VisualBasicHelpers.Left(strName, 4)), TabPage)
 
                     Dim con As Control
-                    con = CType(tabPage.Controls(cls.Left(strName, 5) & "pnlCD"), Control)
+                    con = CType(tabPage.Controls(VisualBasicHelpers.Left(strName, 5) & "pnlCD"), Control)
 
                     Dim optNon As RadioButton
                     optNon = CType(con.Controls(strName & "optNon"), RadioButton)
@@ -129,7 +129,7 @@ Partial Public Class frmMain
                     Dim strName As String = "IDE" & i & "_CD_"
 
                     Dim con As Control
-                    con = CType(tabCat.TabPages("pge" & cls.Left(strName, 4)).Controls(cls.Left(strName, 5) & "pnlCD"), Control)
+                    con = CType(tabCat.TabPages("pge" & VisualBasicHelpers.Left(strName, 4)).Controls(VisualBasicHelpers.Left(strName, 5) & "pnlCD"), Control)
 
                     Dim optNon As RadioButton
                     optNon = CType(con.Controls(strName & "optNon"), RadioButton)
@@ -259,7 +259,7 @@ Partial Public Class frmMain
         Dim strName As String = "FD_"
 
         Dim tabPage As TabPage
-        tabPage = CType(tabCat.TabPages("pge" & cls.Left(strName, 2)), TabPage)
+        tabPage = CType(tabCat.TabPages("pge" & VisualBasicHelpers.Left(strName, 2)), TabPage)
 
         Dim optNon As RadioButton
         optNon = CType(tabPage.Controls(strName & "optNon"), RadioButton)
@@ -295,7 +295,7 @@ Partial Public Class frmMain
 
         If dlg = Windows.Forms.DialogResult.OK Then
             Dim tabPage As TabPage
-            tabPage = CType(tabCat.TabPages("pge" & cls.Left(strName, 2)), TabPage)
+            tabPage = CType(tabCat.TabPages("pge" & VisualBasicHelpers.Left(strName, 2)), TabPage)
             ' The chosen file goes into the combo text and to the front of the recent list. The
             ' image option is then selected.
             tabPage.Controls(strName & "cmbImg").Text = FD_dlgImage.FileName
@@ -318,9 +318,9 @@ Partial Public Class frmMain
         Dim strBefore As String = ""
         Dim i As Integer
 
-        If cls.Nz(strFullPath, "") <> "" Then
+        If VisualBasicHelpers.ValueOrDefault(strFullPath, "") <> "" Then
             For Each Str As String In Split(My.Settings.FD_FileList, ";")
-                If cls.Nz(Str, "") <> "" Then
+                If VisualBasicHelpers.ValueOrDefault(Str, "") <> "" Then
                     If Str.ToLower <> strFullPath.ToLower Then
                         strBefore = strBefore & Str.ToLower & ";"
                     End If
@@ -336,16 +336,16 @@ Partial Public Class frmMain
 
         Dim cmb As ComboBox
         Dim tabPage As TabPage
-        tabPage = CType(tabCat.TabPages("pge" & cls.Left(strName, 2)), TabPage)
+        tabPage = CType(tabCat.TabPages("pge" & VisualBasicHelpers.Left(strName, 2)), TabPage)
         cmb = CType(tabPage.Controls(strName & "cmbImg"), ComboBox)
 
         ' The combo items are cleared and refilled only when the stored list has content.
         ' Otherwise the current items stay.
-        If cls.Nz(My.Settings.FD_FileList, "") <> "" Then
+        If VisualBasicHelpers.ValueOrDefault(My.Settings.FD_FileList, "") <> "" Then
             cmb.Items.Clear()
 
             For Each Str As String In Split(My.Settings.FD_FileList, ";")
-                If cls.Nz(Str, "") <> "" Then
+                If VisualBasicHelpers.ValueOrDefault(Str, "") <> "" Then
                     cmb.Items.Add(Str.ToLower)
                 End If
             Next
@@ -367,7 +367,7 @@ Partial Public Class frmMain
 
             Dim cmb As ComboBox
             Dim tabPage As TabPage
-            tabPage = CType(tabCat.TabPages("pge" & cls.Left(strName, 2)), TabPage)
+            tabPage = CType(tabCat.TabPages("pge" & VisualBasicHelpers.Left(strName, 2)), TabPage)
             cmb = CType(tabPage.Controls(strName & "cmbDrv"), ComboBox)
             cmb.Items.Clear()
 
@@ -398,7 +398,7 @@ Partial Public Class frmMain
             Dim strName As String = "FD_"
 
             Dim tabPage As TabPage
-            tabPage = CType(tabCat.TabPages("pge" & cls.Left(strName, 2)), TabPage)
+            tabPage = CType(tabCat.TabPages("pge" & VisualBasicHelpers.Left(strName, 2)), TabPage)
 
             Dim optNon As RadioButton
             optNon = CType(tabPage.Controls(strName & "optNon"), RadioButton)
@@ -418,7 +418,7 @@ Partial Public Class frmMain
                 Call err.SetError(cmbDrv, "")
                 valid = True
             ElseIf optImg.Checked = True Then
-                If cls.Nz(cmbImg.Text, "") <> "" Then
+                If VisualBasicHelpers.ValueOrDefault(cmbImg.Text, "") <> "" Then
                     ' The image must exist on disk at check time. It is not opened here.
                     If My.Computer.FileSystem.FileExists(cmbImg.Text) = True Then
                         Call err.SetError(cmbImg, "")
@@ -435,7 +435,7 @@ Partial Public Class frmMain
             ElseIf optDrv.Checked = True Then
                 ' A host drive only needs non-empty text. It is not checked against the host's
                 ' drive list.
-                If cls.Nz(cmbDrv.Text, "") <> "" Then
+                If VisualBasicHelpers.ValueOrDefault(cmbDrv.Text, "") <> "" Then
                     Call err.SetError(cmbDrv, "")
                     valid = True
                 Else
@@ -474,7 +474,7 @@ Partial Public Class frmMain
                     Dim strName As String = "FD_"
 
                     Dim tabPage As TabPage
-                    tabPage = CType(tabCat.TabPages("pge" & cls.Left(strName, 2)), TabPage)
+                    tabPage = CType(tabCat.TabPages("pge" & VisualBasicHelpers.Left(strName, 2)), TabPage)
 
                     Dim optNon As RadioButton
                     optNon = CType(tabPage.Controls(strName & "optNon"), RadioButton)
@@ -558,7 +558,7 @@ Partial Public Class frmMain
                     Dim strName As String = "FD_"
 
                     Dim tabPage As TabPage
-                    tabPage = CType(tabCat.TabPages("pge" & cls.Left(strName, 2)), TabPage)
+                    tabPage = CType(tabCat.TabPages("pge" & VisualBasicHelpers.Left(strName, 2)), TabPage)
 
                     Dim optNon As RadioButton
                     optNon = CType(tabPage.Controls(strName & "optNon"), RadioButton)
@@ -675,7 +675,7 @@ Partial Public Class frmMain
         Dim strName As String = "LPT_"
 
         Dim tabPage As TabPage
-        tabPage = CType(tabCat.TabPages("pge" & cls.Left(strName, 3)), TabPage)
+        tabPage = CType(tabCat.TabPages("pge" & VisualBasicHelpers.Left(strName, 3)), TabPage)
 
         Dim optNon As RadioButton
         optNon = CType(tabPage.Controls(strName & "optNon"), RadioButton)

@@ -14,7 +14,7 @@ Partial Public Class frmMain
 
             ' Page key is "pge" plus the first three characters of the prefix, so "LPT_" gives
             ' "pgeLPT"; the controls inside are named prefix plus suffix, e.g. "LPT_cmbDrv".
-            With tabCat.TabPages.Item("pge" & cls.Left(pfx, 3))
+            With tabCat.TabPages.Item("pge" & VisualBasicHelpers.Left(pfx, 3))
                 Dim cmbDrv As ComboBox = CType(.Controls.Item(pfx & "cmbDrv"), ComboBox)
                 cmbDrv.Items.Clear()
                 Try
@@ -44,7 +44,7 @@ Partial Public Class frmMain
 
             pfx = "LPT_"        '接頭語
 
-            With tabCat.TabPages.Item("pge" & cls.Left(pfx, 3))
+            With tabCat.TabPages.Item("pge" & VisualBasicHelpers.Left(pfx, 3))
                 Dim optNon As RadioButton = CType(.Controls.Item(pfx & "optNon"), RadioButton)
                 Dim optDrv As RadioButton = CType(.Controls.Item(pfx & "optDrv"), RadioButton)
                 Dim cmbDrv As ComboBox = CType(.Controls.Item(pfx & "cmbDrv"), ComboBox)
@@ -52,7 +52,7 @@ Partial Public Class frmMain
                 If optNon.Checked Then
                     flgB = True
                 ElseIf optDrv.Checked Then
-                    If cls.Nz(cmbDrv.Text, "") <> "" Then
+                    If VisualBasicHelpers.ValueOrDefault(cmbDrv.Text, "") <> "" Then
                         Call err.SetError(cmbDrv, "")
                         flgB = True
                     Else
@@ -86,7 +86,7 @@ Partial Public Class frmMain
                 If IsNothing(vmVM.ParallelPorts) = False Then
                     Dim pfx As String = "LPT_"        '接頭語
 
-                    With tabCat.TabPages.Item("pge" & cls.Left(pfx, 3))
+                    With tabCat.TabPages.Item("pge" & VisualBasicHelpers.Left(pfx, 3))
                         Dim optNon As RadioButton = CType(.Controls.Item(pfx & "optNon"), RadioButton)
                         Dim optDrv As RadioButton = CType(.Controls.Item(pfx & "optDrv"), RadioButton)
                         Dim cmbDrv As ComboBox = CType(.Controls.Item(pfx & "cmbDrv"), ComboBox)
@@ -97,13 +97,13 @@ Partial Public Class frmMain
                             pName = CType(vPX, IVMParallelPort).Name
 
                             With CType(vPX, IVMParallelPort)
-                                If cls.Nz(.Name, "") = "" Then
+                                If VisualBasicHelpers.ValueOrDefault(.Name, "") = "" Then
                                     ' Grid row 5 holds this page's summary. Each port overwrites
                                     ' it, so with several ports the last one shown wins.
                                     dgv.Item("colValue", 5).Value = "接続なし"
                                     optNon.Checked = True
                                 Else
-                                    Dim val As String = CStr(cls.Nz(.Name, ""))
+                                    Dim val As String = CStr(VisualBasicHelpers.ValueOrDefault(.Name, ""))
                                     dgv.Item("colValue", 5).Value = val
                                     optDrv.Checked = True
                                     cmbDrv.Text = val
@@ -144,7 +144,7 @@ Partial Public Class frmMain
                 If IsNothing(vmVM.ParallelPorts) = False Then
                     Dim pfx As String = "LPT_"        '接頭語
 
-                    With tabCat.TabPages.Item("pge" & cls.Left(pfx, 3))
+                    With tabCat.TabPages.Item("pge" & VisualBasicHelpers.Left(pfx, 3))
                         Dim optNon As RadioButton = CType(.Controls.Item(pfx & "optNon"), RadioButton)
                         Dim optDrv As RadioButton = CType(.Controls.Item(pfx & "optDrv"), RadioButton)
                         Dim cmbDrv As ComboBox = CType(.Controls.Item(pfx & "cmbDrv"), ComboBox)

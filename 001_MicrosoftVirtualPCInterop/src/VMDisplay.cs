@@ -1,0 +1,9 @@
+namespace Microsoft.VirtualPC.Interop
+{
+    /// <summary>
+    /// The display of a machine.
+    /// </summary>
+    public interface VMDisplay : IVMDisplay
+    {
+    }
+}

@@ -1,0 +1,9 @@
+namespace Microsoft.VirtualPC.Interop
+{
+    /// <summary>
+    /// The guest operating system of a machine.
+    /// </summary>
+    public interface VMGuestOS : IVMGuestOS
+    {
+    }
+}

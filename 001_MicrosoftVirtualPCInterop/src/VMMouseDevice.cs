@@ -1,0 +1,9 @@
+namespace Microsoft.VirtualPC.Interop
+{
+    /// <summary>
+    /// The mouse of a machine.
+    /// </summary>
+    public interface VMMouseDevice : IVMMouse
+    {
+    }
+}

@@ -1,0 +1,9 @@
+namespace Microsoft.VirtualPC.Interop
+{
+    /// <summary>
+    /// A support driver of the host.
+    /// </summary>
+    public interface VMSupportDriver
+    {
+    }
+}

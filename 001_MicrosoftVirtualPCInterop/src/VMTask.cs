@@ -1,0 +1,9 @@
+namespace Microsoft.VirtualPC.Interop
+{
+    /// <summary>
+    /// A running host task, as the long operations return it.
+    /// </summary>
+    public interface VMTask : IVMTask
+    {
+    }
+}

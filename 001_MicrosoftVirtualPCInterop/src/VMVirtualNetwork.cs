@@ -1,0 +1,9 @@
+namespace Microsoft.VirtualPC.Interop
+{
+    /// <summary>
+    /// A virtual network of the host.
+    /// </summary>
+    public interface VMVirtualNetwork : IVMVirtualNetwork
+    {
+    }
+}
