@@ -52,7 +52,7 @@ Public Class LhaExtractor
         If Not extractDir.EndsWith("\"c) Then extractDir = extractDir & "\"c
         If extractDir.IndexOf(" "c) > 0 Then extractDir = """" & extractDir & """"
         ' No window or output buffer is passed; any nonzero result is treated as failure.
-        Dim result As Integer = Unlha(CInt(0), String.Format("x {0} {1} {2}", archiveFile, extractDir, extractFile), Nothing, CInt(0))
+        Dim result As Integer = Unlha(CInt(0), String.Format("x {0} {1} {2}", archiveFile, extractDir, extractFile), "", CInt(0))
         If result <> 0 Then Throw New ApplicationException("アーカイブの展開に失敗しました。")
     End Sub
 End Class
