@@ -25,6 +25,7 @@ Partial Public Class frmMain
             For i As Integer = 0 To 3
                 cmbDevc = tabCat.TabPages("pgeIDE" & i).Controls("IDE" & i & "_cmbDevice")
                 vDevc = vType(i) : intDevN = cmbDevc.SelectedIndex
+                blnChgd = False
 
                 ' The removal only runs when the attached type differs from the selection. It
                 ' removes the device of the old type at this slot.
@@ -49,9 +50,8 @@ Partial Public Class frmMain
                                             MsgBox("IDE " & intBusN & vbCrLf & err.Message, MsgBoxStyle.Critical, "警告")
                                         End Try
 
-                                        ' Set even when the removal threw. It is not cleared for
-                                        ' later slots, so once any slot changes, every later hard
-                                        ' disk or DVD slot also goes through Add.
+                                        ' Set even when the removal threw, so this slot's new
+                                        ' device still goes through Add.
                                         blnChgd = True
                                         Exit For
                                     End If
