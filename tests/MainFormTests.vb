@@ -258,6 +258,21 @@ Public Class MainFormTests
         End Try
     End Sub
 
+    Public Shared Sub BrowsePutsTheChosenDiskIntoTheSlotAndTheRecentList()
+        Dim folder As String = NewHost(TwoMachines)
+        Dim form As frmMain = OpenMain()
+        Try
+            form.tabCat.SelectedIndex = 2
+            form.IDE2_cmbDevice.SelectedIndex = 1
+            Choosing(form.HD_dlgImage, folder & "/data.vhd", Sub() form.IDE2_HD_btnImg.PerformClick())
+            Check.Equal(folder & "/data.vhd", form.IDE2_HD_cmbImg.Text, "slot")
+            Check.IsTrue(app.My.MySettings.Default.HD_FileList.StartsWith(folder.ToLower() & "/data.vhd;"), "recent disks")
+            Check.IsTrue(form.IDE3_HD_cmbImg.Items.Contains(folder.ToLower() & "/data.vhd"), "every slot lists it")
+        Finally
+            Close(form)
+        End Try
+    End Sub
+
     ''' <summary>A grid row shows its tab, a tab writes its help, and a slot's device shows its panel.</summary>
     Public Shared Sub RowsTabsAndDevicesSwitchWhatIsShown()
         NewHost(TwoMachines)

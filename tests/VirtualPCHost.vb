@@ -67,6 +67,31 @@ Public Module VirtualPCHost
         Return texts
     End Function
 
+    ''' <summary>
+    ''' Runs the action while a person picks the path in the file or folder dialog that it opens,
+    ''' and presses Open or OK.
+    ''' </summary>
+    Public Sub Choosing(dialog As CommonDialog, chosen As String, action As Action)
+        Dim timer As New Timer With {.Interval = 50}
+        If TypeOf dialog Is FolderBrowserDialog Then CType(dialog, FolderBrowserDialog).SelectedPath = chosen
+        AddHandler timer.Tick,
+            Sub()
+                Dim box As Form = Application.OpenForms.Cast(Of Form)().FirstOrDefault(Function(f) f.GetType().Name = "DialogForm")
+                If box Is Nothing Then Return
+                timer.Stop()
+                If TypeOf dialog Is FileDialog Then
+                    GetType(FileDialog).GetField("fileNameComboBox", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(dialog).Text = chosen
+                End If
+                box.Controls.OfType(Of Button)().First(Function(b) b.Text = "Open" OrElse b.Text = "OK").PerformClick()
+            End Sub
+        timer.Start()
+        Try
+            action()
+        Finally
+            timer.Stop()
+        End Try
+    End Sub
+
     ''' <summary>The host's own view of a machine, as another clsWVPC sees it.</summary>
     Public Function Machine(name As String) As Microsoft.VirtualPC.Interop.IVMVirtualMachine
         Return New Microsoft.VirtualPC.Interop.VMVirtualPCClass().FindVirtualMachine(name)
