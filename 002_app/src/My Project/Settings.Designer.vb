@@ -14,7 +14,7 @@ Namespace My
 
         <Global.System.Configuration.ApplicationScopedSettingAttribute(),
          Global.System.Configuration.SpecialSettingAttribute(Global.System.Configuration.SpecialSetting.ConnectionString),
-         Global.System.Configuration.DefaultSettingValueAttribute("Data Source=127.0.0.1,14330;Initial Catalog=app;User ID=app;Password=app;AttachDBFilename=|DataDirectory|\app.mdf")>
+         Global.System.Configuration.DefaultSettingValueAttribute("Data Source=127.0.0.1,14330;Initial Catalog=app;User ID=app;Password=app;AttachDBFilename=app.mdf")>
         Public ReadOnly Property ConnectionString() As String
             Get
                 Return CType(Me("ConnectionString"), String)
