@@ -22,26 +22,23 @@ Public Class FloppyWizardTests
     Public Shared Sub CreatesABlank2HDImageFromTheMainWindow()
         Dim folder As String = NewHost("[Windows XP Mode]" & vbLf & "state = TurnedOff" & vbLf)
         Dim form As frmMain = OpenMain()
-        Dim timer As New Timer With {.Interval = 50}
-        AddHandler timer.Tick,
-            Sub()
-                Dim wizard As frmCreateFloppyDiskImage = app.My.MyProject.Forms.frmCreateFloppyDiskImage
-                If Not wizard.Visible Then Return
-                timer.Stop()
-                Click(wizard.optFormat_2HD)
-                Type(wizard.txtFile, "blank", wizard.txtPath)
-                Type(wizard.txtPath, folder.Replace("/", "\"), wizard.txtFile)
-                Click(wizard.btnNext)
-                Click(wizard.btnNext)
-                Click(wizard.btnCancel)
-            End Sub
-        timer.Start()
+        Dim started As Boolean = False
         Try
             form.tabCat.SelectedIndex = 4
-            form.FD_btnCreateImage.PerformClick()
+            WhileAPersonAnswers(
+                Sub()
+                    Dim wizard As frmCreateFloppyDiskImage = app.My.MyProject.Forms.frmCreateFloppyDiskImage
+                    If started OrElse Not wizard.Visible Then Return
+                    started = True
+                    Click(wizard.optFormat_2HD)
+                    Type(wizard.txtFile, "blank", wizard.txtPath)
+                    Type(wizard.txtPath, folder.Replace("/", "\"), wizard.txtFile)
+                    Click(wizard.btnNext)
+                    Click(wizard.btnNext)
+                    Click(wizard.btnCancel)
+                End Sub, Sub() form.FD_btnCreateImage.PerformClick())
             Check.Equal(1474560L, New FileInfo(Path.Combine(folder, "blank.vfd")).Length, "2HD image")
         Finally
-            timer.Stop()
             Close(form)
         End Try
     End Sub

@@ -45,25 +45,33 @@ Public Module VirtualPCHost
     End Sub
 
     ''' <summary>
-    ''' Runs the action while a person answers each message box that it opens with OK, and
-    ''' returns their texts.
+    ''' Runs the action while a person looks at the screen every 50 ms and does what answer says;
+    ''' the modal windows that the action opens are answered so.
     ''' </summary>
-    Public Function Answered(action As Action) As List(Of String)
-        Dim texts As New List(Of String)
+    Public Sub WhileAPersonAnswers(answer As Action, action As Action)
         Dim timer As New Timer With {.Interval = 50}
-        AddHandler timer.Tick,
-            Sub()
-                For Each box As Form In Application.OpenForms.Cast(Of Form)().Where(Function(f) f.GetType().Name = "MessageBoxForm").ToList()
-                    texts.Add(CStr(box.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(box)))
-                    box.DialogResult = DialogResult.OK
-                Next
-            End Sub
+        AddHandler timer.Tick, Sub() answer()
         timer.Start()
         Try
             action()
         Finally
             timer.Stop()
         End Try
+    End Sub
+
+    ''' <summary>
+    ''' Runs the action while a person answers each message box that it opens with OK, and
+    ''' returns their texts.
+    ''' </summary>
+    Public Function Answered(action As Action) As List(Of String)
+        Dim texts As New List(Of String)
+        WhileAPersonAnswers(
+            Sub()
+                For Each box As Form In Application.OpenForms.Cast(Of Form)().Where(Function(f) f.GetType().Name = "MessageBoxForm").ToList()
+                    texts.Add(CStr(box.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(box)))
+                    box.DialogResult = DialogResult.OK
+                Next
+            End Sub, action)
         Return texts
     End Function
 
@@ -72,24 +80,16 @@ Public Module VirtualPCHost
     ''' and presses Open or OK.
     ''' </summary>
     Public Sub Choosing(dialog As CommonDialog, chosen As String, action As Action)
-        Dim timer As New Timer With {.Interval = 50}
         If TypeOf dialog Is FolderBrowserDialog Then CType(dialog, FolderBrowserDialog).SelectedPath = chosen
-        AddHandler timer.Tick,
+        WhileAPersonAnswers(
             Sub()
                 Dim box As Form = Application.OpenForms.Cast(Of Form)().FirstOrDefault(Function(f) f.GetType().Name = "DialogForm")
                 If box Is Nothing Then Return
-                timer.Stop()
                 If TypeOf dialog Is FileDialog Then
                     GetType(FileDialog).GetField("fileNameComboBox", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(dialog).Text = chosen
                 End If
                 box.Controls.OfType(Of Button)().First(Function(b) b.Text = "Open" OrElse b.Text = "OK").PerformClick()
-            End Sub
-        timer.Start()
-        Try
-            action()
-        Finally
-            timer.Stop()
-        End Try
+            End Sub, action)
     End Sub
 
     ''' <summary>The host's own view of a machine, as another clsWVPC sees it.</summary>
