@@ -134,6 +134,19 @@ Public Class MainFormTests
         End Try
     End Sub
 
+    ''' <summary>The drive combos show the host drive held, not the first one, and Apply keeps it.</summary>
+    Public Shared Sub DriveCombosShowTheHeldHostDriveAndApplyKeepsIt()
+        NewHost("[Server 2008]" & vbLf & "state = TurnedOff" & vbLf & "ide2 = dvd host E" & vbLf & "floppy = host B" & vbLf)
+        Dim form As frmMain = OpenMain()
+        Try
+            Check.Equal("E:|B:", form.IDE2_CD_cmbDrv.Text & "|" & form.FD_cmbDrv.Text, "drive combos")
+            Check.Equal(0, Apply(form).Count, "message boxes")
+            Check.Equal("DVD>E:|B:", Cell(form, 2) & "|" & Cell(form, 4), "grid")
+        Finally
+            Close(form)
+        End Try
+    End Sub
+
     Public Shared Sub ApplyAttachesAndReleasesADVD()
         NewHost(TwoMachines)
         Dim form As frmMain = OpenMain()

@@ -75,9 +75,9 @@ Partial Public Class frmMain
                                     Dim strDrv As String = CD_Drive.HostDriveLetter
                                     dgv("colValue", 0 + i).Value = "DVD>" & strDrv & ":"
                                     optDrv.Checked = True
-                                    ' The drive combo gets the bare letter, while the grid shows
-                                    ' it with a colon.
-                                    cmbDrv.Text = strDrv
+                                    ' The drive combo gets the letter with its colon, as its
+                                    ' items and the grid show it.
+                                    cmbDrv.Text = strDrv & ":"
                                     Exit For
                                 Case Else
                                     Exit For
@@ -513,7 +513,7 @@ Partial Public Class frmMain
                                     Dim strDrv As String = Fdd_Db.HostDriveLetter
                                     dgv("colValue", 4).Value = strDrv & ":"
                                     optDrv.Checked = True
-                                    cmbDrv.Text = strDrv
+                                    cmbDrv.Text = strDrv & ":"
                                     Exit For
                                 Case Else
                                     Exit For
