@@ -134,6 +134,22 @@ Public Class MainFormTests
         End Try
     End Sub
 
+    ''' <summary>A slot that stays a hard disk takes the chosen .vhd, and keeps it when nothing changed.</summary>
+    Public Shared Sub ApplySwapsTheDiskOfASlotThatStaysAHardDisk()
+        Dim folder As String = NewHost(TwoMachines)
+        Dim form As frmMain = OpenMain()
+        Try
+            form.IDE0_HD_cmbImg.Text = folder & "/data.vhd"
+            Check.Equal(0, Apply(form).Count, "message boxes")
+            Check.Equal("HD>" & folder & "/data.vhd|1 MB|1 MB", Cell(form, 0) & "|" & form.IDE0_HD_lblOnSize.Text & "|" & form.IDE0_HD_lblInSize.Text, "new disk")
+            Dim disk As IVMHardDiskConnection = Machine("Windows XP Mode").HardDiskConnections(1)
+            Check.Equal(0, Apply(form).Count, "message boxes")
+            Check.IsTrue(disk Is Machine("Windows XP Mode").HardDiskConnections(1), "unchanged slot left alone")
+        Finally
+            Close(form)
+        End Try
+    End Sub
+
     ''' <summary>The drive combos show the host drive held, not the first one, and Apply keeps it.</summary>
     Public Shared Sub DriveCombosShowTheHeldHostDriveAndApplyKeepsIt()
         NewHost("[Server 2008]" & vbLf & "state = TurnedOff" & vbLf & "ide2 = dvd host E" & vbLf & "floppy = host B" & vbLf)

@@ -27,9 +27,11 @@ Partial Public Class frmMain
                 vDevc = vType(i) : intDevN = cmbDevc.SelectedIndex
                 blnChgd = False
 
-                ' The removal only runs when the attached type differs from the selection. It
-                ' removes the device of the old type at this slot.
-                If vDevc <> intDevN Then
+                ' The removal runs when the attached type differs from the selection, and for a
+                ' slot that stays a hard disk when its chosen file differs (ignoring case) from the
+                ' attached disk's. It removes the device of the old type at this slot.
+                Dim strHDImg As String = tabCat.TabPages("pgeIDE" & i).Controls("IDE" & i & "_pnlHD").Controls("IDE" & i & "_HD_cmbImg").Text
+                If vDevc <> intDevN Or vDevc = 1 Then
                     Select Case vDevc
                         'HD削除
                         Case 1
@@ -41,7 +43,7 @@ Partial Public Class frmMain
                                     ' number, and the message shows the slot index.
                                     intBusN = conHD.BusNumber * 2 + conHD.DeviceNumber
 
-                                    If i = intBusN Then
+                                    If i = intBusN AndAlso (vDevc <> intDevN OrElse conHD.HardDisk.File.ToLower <> strHDImg.ToLower) Then
                                         Try
                                             vmVM.RemoveHardDiskConnection(conHD)
 
