@@ -44,6 +44,8 @@ Public Class HelpersTests
         Check.Equal(-1.23D, H.Round(-1.234D, 2), "negative below half")
         Check.Equal(0D, H.Round(0D, 2), "zero")
         Check.Equal(3D, H.Round(2.5D, 0), "scale 0")
+        Check.Equal(1234567890.12345D, H.Round(1234567890.12345D, 5), "15 digits, positive")
+        Check.Equal(-12345678901.23456D, H.Round(-12345678901.234564D, 5), "15 digits, negative")
     End Sub
 
     Public Shared Sub RoundUpLeavesZeroAndRoundDownGoesTowardIt()

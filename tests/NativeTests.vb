@@ -22,9 +22,10 @@ Public Class NativeTests
 
     Public Shared Sub LhaExtractArchiveQuotesPathsHoldingSpaces()
         Dim folder As String = NewFolder("with space")
-        Dim archive As String = WriteLzh(folder, "one.txt", "first")
-        LhaExtractor.LhaExtractArchive(archive, Path.Combine(folder, "out dir"))
-        Check.Equal("first", File.ReadAllText(Path.Combine(folder, "out dir", "one.txt")), "one.txt")
+        Dim archive As String = WriteLzh(folder, "one.txt", "first", "my notes.txt", "second")
+        LhaExtractor.LhaExtractArchive(archive, Path.Combine(folder, "out dir"), "my notes.txt")
+        Check.Equal("second", File.ReadAllText(Path.Combine(folder, "out dir", "my notes.txt")), "my notes.txt")
+        Check.IsTrue(Not File.Exists(Path.Combine(folder, "out dir", "one.txt")), "one.txt left in the archive")
     End Sub
 
     Public Shared Sub LhaExtractArchiveReportsEachFailureWithItsOwnMessage()

@@ -51,6 +51,7 @@ Public Class LhaExtractor
         ' C:\My Dir becomes "C:\My Dir\".
         If Not extractDir.EndsWith("\"c) Then extractDir = extractDir & "\"c
         If extractDir.IndexOf(" "c) > 0 Then extractDir = """" & extractDir & """"
+        If extractFile.IndexOf(" "c) > 0 Then extractFile = """" & extractFile & """"
         ' No window or output buffer is passed; any nonzero result is treated as failure.
         Dim result As Integer = Unlha(CInt(0), String.Format("x {0} {1} {2}", archiveFile, extractDir, extractFile), "", CInt(0))
         If result <> 0 Then Throw New ApplicationException("アーカイブの展開に失敗しました。")
