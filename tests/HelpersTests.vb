@@ -179,11 +179,11 @@ Public Class HelpersTests
                      Not V.IsMailAddress("a@example.c") AndAlso Not V.IsMailAddress("a.example.com"), "IsMailAddress")
         Check.IsTrue(V.IsURL("http://example.com/a/b.html?x") AndAlso V.IsURL("https://example.com") AndAlso
                      V.IsURL("ftp://files.example.org/pub") AndAlso Not V.IsURL("mailto:a@example.com") AndAlso
-                     Not V.IsURL("http://-example.com"), "IsURL")
+                     Not V.IsURL("http://-example.com") AndAlso V.IsURL("http://example.com:8080/a?x=1&y=2"), "IsURL")
     End Sub
 
     Public Shared Sub FileAndPathCharacters()
-        Check.IsTrue(V.IsNotInvalidCharFile("report 1.txt") AndAlso V.IsNotInvalidCharPath("C:\data\report 1.txt"), "accepted")
+        Check.IsTrue(V.IsNotInvalidCharFile("report (1).txt") AndAlso V.IsNotInvalidCharPath("C:\Program Files (x86)\report 1.txt"), "accepted")
         For Each c As Char In "\/:*?""<>|"
             Check.IsTrue(Not V.IsNotInvalidCharFile("a" & c & "b"), "file refuses " & c)
             Check.IsTrue(V.IsNotInvalidCharPath("a" & c & "b") = (c = "\"c OrElse c = ":"c), "path and " & c)

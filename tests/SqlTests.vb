@@ -87,6 +87,17 @@ Public Class SqlTests
         Check.Equal(2, Count("trn_twice"))
     End Sub
 
+    Public Shared Sub ANewSyncClosesTheEarlierConnectionAndItsTransaction()
+        Dim first As VisualBasicHelpers.SQL_Sync = SyncWith("trn_new")
+        first.trnBegin()
+        first.dbExecuteSQL("INSERT INTO trn_new VALUES (3, 'three')")
+        Dim second As New VisualBasicHelpers.SQL_Sync()
+        second.trnBegin()
+        second.dbExecuteSQL("INSERT INTO trn_new VALUES (4, 'four')")
+        second.trnRollback()
+        Check.Equal(2, Count("trn_new"))
+    End Sub
+
     Public Shared Sub DbShrinkKeepsTheData()
         Dim db As VisualBasicHelpers.SQL_Sync = SyncWith("t_shrink")
         db.dbExecuteSQL("DELETE FROM t_shrink WHERE id = 1")
@@ -101,6 +112,12 @@ Public Class SqlTests
         File.Delete(target)
         db.dbBackup(target)
         Check.IsTrue(File.ReadAllText(target).Contains("backed-up-row"), "backup holds the row")
+        Dim catalogOnly As New SqlConnectionStringBuilder(Setting)
+        catalogOnly.Remove("AttachDBFilename")
+        File.Delete(target)
+        Dim byCatalog As New VisualBasicHelpers.SQL_Sync(catalogOnly.ConnectionString)
+        byCatalog.dbBackup(target)
+        Check.IsTrue(File.ReadAllText(target).Contains("backed-up-row"), "backup through the catalog name")
     End Sub
 
     Public Shared Sub ConDBnameIsTheFileNameWithoutFolderAndLastExtension()

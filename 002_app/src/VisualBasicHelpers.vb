@@ -322,7 +322,8 @@ Public Class VisualBasicHelpers
 
 		''' <summary>
 		''' These fields are Shared, so every new SQL_Sync replaces the connection, command and
-		''' transaction for all instances. The newest constructor call always wins.
+		''' transaction for all instances. The newest constructor call always wins, and closes the
+		''' connection it replaces, which rolls back a transaction still open there.
 		''' </summary>
 		Private Shared _dbCon As SqlConnection = Nothing			'SQLコネクション
 		Private Shared _dbCmd As SqlCommand = Nothing
@@ -330,6 +331,8 @@ Public Class VisualBasicHelpers
 
 
 		Sub New()
+			If Not IsNothing(_dbCon) Then _dbCon.Close()
+			_dbTrn = Nothing
 			_dbCon = New SqlConnection(My.Settings.ConnectionString)
 			_dbCon.Open()
 
@@ -338,6 +341,8 @@ Public Class VisualBasicHelpers
 		End Sub
 
 		Sub New(strConString As String)
+			If Not IsNothing(_dbCon) Then _dbCon.Close()
+			_dbTrn = Nothing
 			_dbCon = New SqlConnection(strConString)
 			_dbCon.Open()
 
@@ -478,16 +483,18 @@ Public Class VisualBasicHelpers
 			Dim strDB As String
 
 			sqlBackup = New SqlClient.SqlConnectionStringBuilder()
-			sqlBackup.ConnectionString = My.Settings.ConnectionString
+			sqlBackup.ConnectionString = _dbCon.ConnectionString
 
+			' The database is named by Initial Catalog, or else by the attached file's name.
 			strDB = sqlBackup("Initial Catalog").ToString()
+			If strDB = "" Then strDB = conDBname
 
 			If blnOw Then
 				' In SQL Server, FORMAT writes a new media header and overwrites existing backup
 				' sets. NOFORMAT keeps them and appends.
-				_dbCmd.CommandText = "BACKUP DATABASE " & conDBname & " TO DISK = @strFile WITH FORMAT"
+				_dbCmd.CommandText = "BACKUP DATABASE " & strDB & " TO DISK = @strFile WITH FORMAT"
 			Else
-				_dbCmd.CommandText = "BACKUP DATABASE " & conDBname & " TO DISK = @strFile WITH NOFORMAT"
+				_dbCmd.CommandText = "BACKUP DATABASE " & strDB & " TO DISK = @strFile WITH NOFORMAT"
 			End If
 
 			' The command is shared, so @strFile is cleared before and after the call. Otherwise
@@ -774,17 +781,17 @@ Public Class VisualBasicHelpers
 		End Function
 
 		Public Shared Function IsURL(strVal As String) As Boolean
-			Return System.Text.RegularExpressions.Regex.IsMatch(strVal, "^(ht|f)tp(s?)\:\/\/[0-9a-zA-Z]([-.\w]*[0-9a-zA-Z])*(:(0-9)*)*(\/?)([a-zA-Z0-9\-\.\?\,\'\/\\\+&amp;%\$#_]*)?$")
+			Return System.Text.RegularExpressions.Regex.IsMatch(strVal, "^(ht|f)tp(s?)\:\/\/[0-9a-zA-Z]([-.\w]*[0-9a-zA-Z])*(:[0-9]*)*(\/?)([a-zA-Z0-9\-\.\?\,\'\/\\\+&amp;%\$#_=]*)?$")
 		End Function
 
 		Public Shared Function IsNotInvalidCharFile(strVal As String) As Boolean
-			Return Not System.Text.RegularExpressions.Regex.IsMatch(strVal, "^.*[(\\|/|:|\*|?|\""|<|>|\|)].*$")
+			Return Not System.Text.RegularExpressions.Regex.IsMatch(strVal, "^.*[\\|/|:|\*|?|\""|<|>|\|].*$")
 		End Function
 
 		Public Shared Function IsNotInvalidCharPath(strVal As String) As Boolean
 			' Unlike the file check, \ and : are allowed here, so drive letters and folder
 			' separators pass.
-			Return Not System.Text.RegularExpressions.Regex.IsMatch(strVal, "^.*[(/|\*|?|\""|<|>|\|)].*$")
+			Return Not System.Text.RegularExpressions.Regex.IsMatch(strVal, "^.*[/|\*|?|\""|<|>|\|].*$")
 		End Function
 
 	End Class
