@@ -88,6 +88,10 @@ Public Class MainFormTests
             form.VM_btnRefresh.PerformClick()
             Check.Equal("Windows 98", form.cmbVM.SelectedItem, "selected")
             Check.Equal("接続なし", Cell(form, 4), "floppy")
+
+            NewHost(TwoMachines.Replace("floppy = host A", "floppy = host B"))
+            form.VM_btnRefresh.PerformClick()
+            Check.Equal("B:", Cell(form, 4), "floppy of the machine now of that name")
         Finally
             Close(form)
         End Try
@@ -164,7 +168,7 @@ Public Class MainFormTests
     End Sub
 
     Public Shared Sub ApplyAttachesAndReleasesADVD()
-        NewHost(TwoMachines)
+        Dim folder As String = NewHost(TwoMachines)
         Dim form As frmMain = OpenMain()
         Try
             Dim dvd As IVMDVDDrive = Machine("Windows XP Mode").DVDROMDrives(1)
@@ -173,6 +177,11 @@ Public Class MainFormTests
             Check.Equal(0, Apply(form).Count, "message boxes")
             Check.Equal(VMDVDDriveAttachmentType.vmDVDDrive_HostDrive, dvd.Attachment, "attached")
             Check.Equal("E|DVD>E:", dvd.HostDriveLetter & "|" & Cell(form, 1), "host drive")
+
+            form.IDE1_CD_optImg.Checked = True
+            form.IDE1_CD_cmbImg.Text = folder & "/b.iso"
+            Check.Equal(0, Apply(form).Count, "message boxes")
+            Check.Equal(folder & "/b.iso", dvd.ImageFile, "image in place of the host drive")
 
             form.IDE1_CD_optNon.Checked = True
             Check.Equal(0, Apply(form).Count, "message boxes")
@@ -255,7 +264,7 @@ Public Class MainFormTests
             form.LPT_cmbDrv.Items.Clear()
             Apply(form)
             Check.Equal("選択してください|5", form.err.GetError(form.LPT_cmbDrv) & "|" & form.tabCat.SelectedIndex, "no port")
-            Check.Equal("", Machine("Windows XP Mode").ParallelPorts(1).Name, "port unchanged")
+            Check.Equal(Nothing, Machine("Windows XP Mode").ParallelPorts(1).Name, "port unchanged")
         Finally
             Close(form)
         End Try

@@ -22,8 +22,6 @@ Public Module VirtualPCHost
         File.WriteAllBytes(Path.Combine(folder, "a.vfd"), New Byte(1023) {})
         File.WriteAllText(Path.Combine(folder, "machines.txt"), "dvd = D E" & vbLf & "floppy = A B" & vbLf & "parallel = LPT1" & vbLf & machines)
         Environment.SetEnvironmentVariable("VPC_STANDIN_FILE", Path.Combine(folder, "machines.txt"))
-        ' clsWVPC keeps the last machine it looked up by name; "" makes the next lookup a new one.
-        Dim lookup As Object = New clsWVPC().VM("")
         app.My.MySettings.Default.HD_FileList = ""
         app.My.MySettings.Default.CD_FileList = ""
         app.My.MySettings.Default.FD_FileList = ""

@@ -16,8 +16,9 @@ Public Class clsWVPC
     Private Shared _vmTasks As IVMTaskCollection = Nothing
     Private Shared _vmUSBDevices As IVMUSBDeviceCollection = Nothing
     ''' <summary>
-    ''' Holds the last key passed to VirtualMachine, as a string. The starting value "-1" differs
-    ''' from any positive index, so the first call always builds a wrapper.
+    ''' Holds the last key passed to VirtualMachine, as a string. The value "-1" differs from any
+    ''' positive index, so the first call, and the first after New or after a machine is created,
+    ''' deleted, registered, unregistered or started, always builds a wrapper.
     ''' </summary>
     Private Shared _vmVMIdx As String = CStr(-1)
     Private Shared _vmVirtualMachines As IVMVirtualMachineCollection = Nothing
@@ -29,6 +30,7 @@ Public Class clsWVPC
     ''' once and returned as-is by VirtualMachines, VirtualNetworks, USBDeviceCollection and Tasks.
     ''' </summary>
     Public Sub New()
+        _vmVMIdx = CStr(-1)
         _vmVirtualPC = New VMVirtualPCClass
         _vmVirtualMachines = _vmVirtualPC.VirtualMachines
         _vmVirtualNetworks = _vmVirtualPC.VirtualNetworks
@@ -96,6 +98,7 @@ Public Class clsWVPC
 
     Public Function CreateVirtualMachine(configurationName As String, configurationPath As String) As VMVirtualMachine
         Try
+            _vmVMIdx = CStr(-1)
             Return _vmVirtualPC.CreateVirtualMachine(configurationName, configurationPath)
         Catch ex As Exception
             Throw
@@ -113,6 +116,7 @@ Public Class clsWVPC
 
     Public Sub DeleteVirtualMachine(VirtualMachine As VMVirtualMachine)
         Try
+            _vmVMIdx = CStr(-1)
             _vmVirtualPC.DeleteVirtualMachine(VirtualMachine)
         Catch ex As Exception
             Throw
@@ -257,6 +261,7 @@ Public Class clsWVPC
 
     Public Function RegisterVirtualMachine(configurationName As String, configurationPath As String) As VMVirtualMachine
         Try
+            _vmVMIdx = CStr(-1)
             Return _vmVirtualPC.RegisterVirtualMachine(configurationName, configurationPath)
         Catch ex As Exception
             Throw
@@ -333,6 +338,7 @@ Public Class clsWVPC
     Public Sub UnregisterVirtualMachine(VirtualMachine As VMVirtualMachine)
         ' Unlike its neighbours, this call has no Try block. Errors reach the caller the same way
         ' either way.
+        _vmVMIdx = CStr(-1)
         _vmVirtualPC.UnregisterVirtualMachine(VirtualMachine)
     End Sub
 
@@ -377,9 +383,10 @@ Public Class clsWVPC
     Public Property VirtualMachine(Index As Object) As clsWVPC._VirtualMachineEx
         Get
             ' The wrapper is rebuilt only when the key differs from the one used last time, so
-            ' calling VirtualMachine(2) twice in a row returns the same wrapper without a new
-            ' lookup. Because _VirtualMachineEx keeps its handles in Shared fields, building one
-            ' for a new key also repoints every wrapper handed out earlier.
+            ' calling VirtualMachine(2) twice in a row, with no new clsWVPC and no machine
+            ' created, deleted or started between, returns the same wrapper without a new lookup.
+            ' Because _VirtualMachineEx keeps its handles in Shared fields, building one for a new
+            ' key also repoints every wrapper handed out earlier.
             If _vmVMIdx <> Index Then
                 _vmVirtualMachineEx = New clsWVPC._VirtualMachineEx(Index)
             End If
@@ -744,11 +751,11 @@ Public Class clsWVPC
                 _vmAccountant = _vmVirtualMachine.Accountant
                 _vmDisplay = _vmVirtualMachine.Display
                 _vmKeyboard = _vmVirtualMachine.Keyboard
-                ' The mouse handle is read only for a running machine. Otherwise _vmMouse keeps
-                ' what the shared field already held. That is Nothing until some running machine
-                ' has been wrapped, and that earlier machine's mouse afterwards.
+                ' The mouse handle is read only for a running machine. Otherwise it is Nothing.
                 If _vmVirtualMachine.State = VMVMState.vmVMState_Running Then
                     _vmMouse = _vmVirtualMachine.Mouse
+                Else
+                    _vmMouse = Nothing
                 End If
                 _vmHardDiskConnections = _vmVirtualMachine.HardDiskConnections
                 _vmFloppyDrives = _vmVirtualMachine.FloppyDrives
@@ -1048,7 +1055,7 @@ Public Class clsWVPC
 
         Public ReadOnly Property Mouse() As VMMouseDevice
             Get
-                ' Holds Nothing until a running machine has been wrapped; see the constructor.
+                ' Holds Nothing unless the wrapped machine was running; see the constructor.
                 Return DirectCast(_vmMouse, VMMouseDevice)
             End Get
         End Property
@@ -1256,6 +1263,7 @@ Public Class clsWVPC
 
         Public Function Startup() As VMTask
             Try
+                _vmVMIdx = CStr(-1)
                 Return _vmVirtualMachine.Startup()
             Catch ex As Exception
                 Throw
@@ -1264,6 +1272,7 @@ Public Class clsWVPC
 
         Public Function Startup2(startupOption As VMStartupOption) As VMTask
             Try
+                _vmVMIdx = CStr(-1)
                 Return _vmVirtualMachine.Startup2(startupOption)
             Catch ex As Exception
                 Throw

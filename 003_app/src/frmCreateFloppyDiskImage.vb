@@ -96,11 +96,13 @@ Public Class frmCreateFloppyDiskImage
                 End If
             Case 2 '処理
                 ' Checked again at creation time because the folder or file may have changed after
-                ' the input page.
+                ' the input page. Either failure keeps the wizard on this page.
                 If My.Computer.FileSystem.DirectoryExists(txtPath.Text) = False Then
                     MsgBox("選択された場所は存在しません。")
+                    Exit Sub
                 ElseIf My.Computer.FileSystem.FileExists(txtPath.Text & txtFile.Text) = True Then
                     MsgBox("すでにファイルが存在します。")
+                    Exit Sub
                 Else
                     Dim wvpc As New clsWVPC()
 

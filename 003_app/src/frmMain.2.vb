@@ -4,11 +4,15 @@ Partial Public Class frmMain
 	Inherits System.Windows.Forms.Form
 
 	''' <summary>
-	''' This handler serves both the form's Load and the Refresh button, so everything below,
-	''' including the settings Upgrade, runs again on every refresh and must tolerate repeat calls.
+	''' This handler serves both the form's Load and the Refresh button, so everything below runs
+	''' again on every refresh and must tolerate repeat calls. The settings of an earlier version
+	''' are taken over once, the first time a new version starts.
 	''' </summary>
 	Private Sub frmMain_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load, VM_btnRefresh.Click
-		My.Settings.Upgrade() 'アップグレード
+		If My.Settings.UpgradeRequired Then
+			My.Settings.Upgrade() 'アップグレード
+			My.Settings.UpgradeRequired = False
+		End If
 		Dim strVM As String = ""
 		' The selected name is saved here because clearing the combo's items below discards the
 		' selection.

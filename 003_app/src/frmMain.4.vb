@@ -174,8 +174,9 @@ Partial Public Class frmMain
                             Select Case CD_state
                                 Case 1 '変更ありの時は、一旦解除する
                                     ' Paths are compared ignoring case. The same image typed in
-                                    ' other letter case is not released and attached again.
-                                    If CD_Drive.ImageFile.ToLower <> cmbImg.Text.ToLower Then
+                                    ' other letter case is not released and attached again. A
+                                    ' change to another kind of attachment releases it too.
+                                    If CD_Drive.ImageFile.ToLower <> cmbImg.Text.ToLower Or Flag <> CD_state Then
                                         Try
                                             CD_Drive.ReleaseImage()
                                         Catch ex As Exception
@@ -189,7 +190,7 @@ Partial Public Class frmMain
                                 Case 2 '変更ありの時は、一旦解除する
                                     ' The combo may hold "D:" or "D". The colon is removed so the
                                     ' text compares with the bare letter the drive reports.
-                                    If CD_Drive.HostDriveLetter.ToLower <> Replace(cmbDrv.Text, ":", "").ToLower Then
+                                    If CD_Drive.HostDriveLetter.ToLower <> Replace(cmbDrv.Text, ":", "").ToLower Or Flag <> CD_state Then
                                         Try
                                             CD_Drive.ReleaseHostDrive()
                                         Catch ex As Exception
@@ -595,8 +596,8 @@ Partial Public Class frmMain
                             Select Case Fdd_state
                                 Case 1 '変更ありの時は、一旦解除する
                                     ' Image paths are compared ignoring case, as with the DVD
-                                    ' slots.
-                                    If Fdd_Db.ImageFile.ToLower <> cmbImg.Text.ToLower Then
+                                    ' slots, and another kind of attachment releases it too.
+                                    If Fdd_Db.ImageFile.ToLower <> cmbImg.Text.ToLower Or Flag <> Fdd_state Then
                                         Try
                                             Fdd_Db.ReleaseImage()
                                         Catch ex As Exception
@@ -608,7 +609,7 @@ Partial Public Class frmMain
                                         Valid = True
                                     End If
                                 Case 2 '変更ありの時は、一旦解除する
-                                    If Fdd_Db.HostDriveLetter.ToLower <> Replace(cmbDrv.Text, ":", "").ToLower Then
+                                    If Fdd_Db.HostDriveLetter.ToLower <> Replace(cmbDrv.Text, ":", "").ToLower Or Flag <> Fdd_state Then
                                         Try
                                             Fdd_Db.ReleaseHostDrive()
                                         Catch ex As Exception

@@ -158,7 +158,7 @@ Partial Public Class frmMain
                             pName = CType(vPX, IVMParallelPort).Name
 
                             With CType(vPX, IVMParallelPort)
-                                vName = .Name
+                                vName = CStr(VisualBasicHelpers.ValueOrDefault(.Name, ""))
                                 cName = cmbDrv.Text
 
                                 If optDrv.Checked = True Then

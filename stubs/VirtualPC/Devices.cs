@@ -100,7 +100,8 @@ namespace Microsoft.VirtualPC.Interop
 
     /// <summary>
     /// What a DVD or floppy drive holds: nothing (0), an image file (1) or one of the host's drives
-    /// (2). Attaching replaces what the drive held; releasing empties it.
+    /// (2). A drive that holds something refuses to attach more (VM_E_DRIVE_IN_USE); releasing
+    /// empties it.
     /// </summary>
     internal abstract class Drive
     {
@@ -118,6 +119,10 @@ namespace Microsoft.VirtualPC.Interop
 
         private string Hold(int kind, string imageFile, string hostDriveLetter)
         {
+            if (kind != 0 && attachment != 0)
+            {
+                throw new InvalidOperationException("A host drive or image is already attached to this drive.");
+            }
             string released = attachment == 1 ? ImageFile : HostDriveLetter;
             attachment = kind;
             ImageFile = imageFile;
@@ -157,7 +162,8 @@ namespace Microsoft.VirtualPC.Interop
     }
 
     /// <summary>
-    /// A parallel port, connected to the host's port by its name or disconnected by "".
+    /// A parallel port, connected to the host's port by its name or disconnected by "". A
+    /// disconnected port has no name: it reads as null, as an empty BSTR may come through COM.
     /// </summary>
     internal sealed class ParallelPort : vmParallelPort
     {
@@ -165,7 +171,7 @@ namespace Microsoft.VirtualPC.Interop
 
         public string Name
         {
-            get => name;
+            get => name == "" ? null : name;
             set
             {
                 if (!string.IsNullOrEmpty(value) && !string.Equals(value, StandInHost.ParallelPort, StringComparison.OrdinalIgnoreCase))

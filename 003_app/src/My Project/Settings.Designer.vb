@@ -62,6 +62,16 @@ Namespace My
                 Me("FD_FileList") = value
             End Set
         End Property
+
+        <Global.System.Configuration.UserScopedSettingAttribute(), Global.System.Configuration.DefaultSettingValueAttribute("True")>
+        Public Property UpgradeRequired() As Boolean
+            Get
+                Return CType(Me("UpgradeRequired"), Boolean)
+            End Get
+            Set(value As Boolean)
+                Me("UpgradeRequired") = value
+            End Set
+        End Property
     End Class
 End Namespace
 
