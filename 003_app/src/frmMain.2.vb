@@ -193,7 +193,7 @@ Partial Public Class frmMain
 	Private Sub tabCat_Click(ByVal sender As Object, ByVal e As EventArgs) Handles tabCat.Click
 		dgv.Rows(tabCat.SelectedIndex).Selected = True
 		Select Case tabCat.SelectedIndex
-			Case 0 To 3
+			Case cntIDE0 To cntIDE3
 				Dim cmbDevice As ComboBox
 				' The lookup depends on the naming pattern page "pgeIDEn" holding combo
 				' "IDEn_cmbDevice". Renaming either control breaks it.
@@ -210,11 +210,11 @@ Partial Public Class frmMain
 						lblMessage.Text = "仮想マシンに、イメージファイル (.iso) や、お使いのコンピューターの DVD ドライブを接続することができます。" & vbCrLf &
 										"接続するデバイスを変更するには、仮想マシンの状態をシャットダウンにしてください。"
 				End Select
-			Case 4
+			Case cntFD
 				lblMessage.Text = "仮想マシンに、イメージファイル (.vfd) や、お使いのコンピューターのフロッピードライブを接続することができます。[作成(C)...] を使用して、未フォーマットのイメージファイルを作成することもできます。"
-			Case 5
+			Case cntLPT
 				lblMessage.Text = "仮想マシンに、お使いのコンピューターのパラレルポートを接続することができます。"
-			Case 6
+			Case cntCRT
 				lblMessage.Text = "仮想マシンの画面の解像度を変更することができます。" & vbCrLf &
 								"変更するには、仮想マシンの状態をシャットダウンにしてください。"
 		End Select
@@ -265,13 +265,13 @@ Partial Public Class frmMain
 				Select Case cmbDevice.SelectedIndex
 					Case 0
 						' Slot n is written to grid row n.
-						dgv("colValue", 0 + intIDE).Value = "なし"
+						dgv("colValue", cntIDE0 + intIDE).Value = "なし"
 						tabCat.TabPages("pgeIDE" & intIDE).ImageKey = "HD2"
 					Case 1
-						dgv("colValue", 0 + intIDE).Value = "HD"
+						dgv("colValue", cntIDE0 + intIDE).Value = "HD"
 						tabCat.TabPages("pgeIDE" & intIDE).ImageKey = "HD1"
 					Case 2
-						dgv("colValue", 0 + intIDE).Value = "DVD"
+						dgv("colValue", cntIDE0 + intIDE).Value = "DVD"
 						tabCat.TabPages("pgeIDE" & intIDE).ImageKey = "DVD"
 				End Select
 			Next

@@ -299,7 +299,7 @@ Partial Public Class frmMain
             ' The loop stops at the first failure, so a later True cannot hide it. The tab at
             ' index intId is selected, so tab order must follow slot order.
             If blnValid = False Then
-                tabCat.SelectedIndex = 0 + intId
+                tabCat.SelectedIndex = cntIDE0 + intId
                 Exit For
             End If
         Next
@@ -345,7 +345,7 @@ Partial Public Class frmMain
                             strFile = VHD.File
 
                             ' Grid row j shows slot j.
-                            dgv("colValue", 0 + j).Value = "HD>" & strFile
+                            dgv("colValue", cntIDE0 + j).Value = "HD>" & strFile
 
                             radOpt.Checked = True
                             cmbImg.Text = strFile
@@ -387,7 +387,7 @@ Partial Public Class frmMain
 
                     pnlCtrl = Nothing
                 Else
-                    dgv("colValue", 0 + j).Value = "HD>仮想ドライブを見失いました"
+                    dgv("colValue", cntIDE0 + j).Value = "HD>仮想ドライブを見失いました"
                 End If
             Next
         Else
@@ -589,7 +589,7 @@ Partial Public Class frmMain
             End If
 
             If blnValid = False Then
-                tabCat.SelectedIndex = 0 + intId
+                tabCat.SelectedIndex = cntIDE0 + intId
                 Exit For
             End If
         Next

@@ -58,7 +58,7 @@ Partial Public Class frmMain
                             ' only the drive loop; the slot loop goes on.
                             Select Case CD_Drive.Attachment
                                 Case 0
-                                    dgv("colValue", 0 + i).Value = "DVD>ディスクなし"
+                                    dgv("colValue", cntIDE0 + i).Value = "DVD>ディスクなし"
                                     optNon.Checked = True
                                     ' Clear the image pick so a previous image does not look
                                     ' chosen for an empty drive.
@@ -66,14 +66,14 @@ Partial Public Class frmMain
                                     Exit For
                                 Case 1
                                     Dim strFil As String = CD_Drive.ImageFile
-                                    dgv("colValue", 0 + i).Value = "DVD>" & strFil
+                                    dgv("colValue", cntIDE0 + i).Value = "DVD>" & strFil
                                     optImg.Checked = True
                                     cmbImg.Text = strFil
                                     CD_InitImg(strFil)
                                     Exit For
                                 Case 2
                                     Dim strDrv As String = CD_Drive.HostDriveLetter
-                                    dgv("colValue", 0 + i).Value = "DVD>" & strDrv & ":"
+                                    dgv("colValue", cntIDE0 + i).Value = "DVD>" & strDrv & ":"
                                     optDrv.Checked = True
                                     ' The drive combo gets the letter with its colon, as its
                                     ' items and the grid show it.
@@ -100,7 +100,7 @@ Partial Public Class frmMain
                 Else
                     ' Without a drive collection, every slot row gets this message and the
                     ' controls keep their old state.
-                    dgv("colValue", 0 + i).Value = "DVD>仮想ドライブを見失いました"
+                    dgv("colValue", cntIDE0 + i).Value = "DVD>仮想ドライブを見失いました"
                 End If
             Next
 
@@ -245,7 +245,7 @@ Partial Public Class frmMain
                     Next
                     con = Nothing
                 Else
-                    dgv("colValue", 0 + i).Value = "DVD>仮想ドライブを見失いました"
+                    dgv("colValue", cntIDE0 + i).Value = "DVD>仮想ドライブを見失いました"
                 End If
             Next
         Else
@@ -450,7 +450,7 @@ Partial Public Class frmMain
             tabPage = Nothing
 
             If valid = False Then
-                tabCat.SelectedIndex = 4
+                tabCat.SelectedIndex = cntFD
                 Exit For
             End If
         Next
@@ -499,20 +499,20 @@ Partial Public Class frmMain
                         If i = Fdd_Number Then
                             Select Case Fdd_Db.Attachment
                                 Case 0
-                                    dgv("colValue", 4).Value = "接続なし"
+                                    dgv("colValue", cntFD).Value = "接続なし"
                                     optNon.Checked = True
                                     cmbImg.SelectedIndex = -1
                                     Exit For
                                 Case 1
                                     Dim strFil As String = Fdd_Db.ImageFile
-                                    dgv("colValue", 4).Value = strFil
+                                    dgv("colValue", cntFD).Value = strFil
                                     optImg.Checked = True
                                     cmbImg.Text = strFil
                                     FD_InitImg(strFil)
                                     Exit For
                                 Case 2
                                     Dim strDrv As String = Fdd_Db.HostDriveLetter
-                                    dgv("colValue", 4).Value = strDrv & ":"
+                                    dgv("colValue", cntFD).Value = strDrv & ":"
                                     optDrv.Checked = True
                                     cmbDrv.Text = strDrv & ":"
                                     Exit For
@@ -531,7 +531,7 @@ Partial Public Class frmMain
 
                     tabPage = Nothing
                 Else
-                    dgv("colValue", 4).Value = "仮想ドライブを見失いました"
+                    dgv("colValue", cntFD).Value = "仮想ドライブを見失いました"
                 End If
             Next
         Else
@@ -661,7 +661,7 @@ Partial Public Class frmMain
 
                     tabPage = Nothing
                 Else
-                    dgv("colValue", 4).Value = "仮想ドライブを見失いました"
+                    dgv("colValue", cntFD).Value = "仮想ドライブを見失いました"
                 End If
             Next
         Else

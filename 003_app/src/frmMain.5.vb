@@ -67,7 +67,7 @@ Partial Public Class frmMain
 
             If flgB = False Then
                 ' On failure, switches to tab index 5 before returning False.
-                tabCat.SelectedIndex = 5
+                tabCat.SelectedIndex = cntLPT
                 Exit For
             End If
 
@@ -100,11 +100,11 @@ Partial Public Class frmMain
                                 If VisualBasicHelpers.ValueOrDefault(.Name, "") = "" Then
                                     ' Grid row 5 holds this page's summary. Each port overwrites
                                     ' it, so with several ports the last one shown wins.
-                                    dgv.Item("colValue", 5).Value = "接続なし"
+                                    dgv.Item("colValue", cntLPT).Value = "接続なし"
                                     optNon.Checked = True
                                 Else
                                     Dim val As String = CStr(VisualBasicHelpers.ValueOrDefault(.Name, ""))
-                                    dgv.Item("colValue", 5).Value = val
+                                    dgv.Item("colValue", cntLPT).Value = val
                                     optDrv.Checked = True
                                     cmbDrv.Text = val
                                 End If
@@ -123,7 +123,7 @@ Partial Public Class frmMain
                 Else
                     ' The VM exists but reports no port collection, so only the summary cell is
                     ' updated.
-                    dgv.Item("colValue", 5).Value = "仮想パラレルポートを見失いました"
+                    dgv.Item("colValue", cntLPT).Value = "仮想パラレルポートを見失いました"
                 End If
 
             Next
@@ -209,7 +209,7 @@ Partial Public Class frmMain
                     End With
 
                 Else
-                    dgv.Item("colValue", 5).Value = "仮想パラレルポートを見失いました"
+                    dgv.Item("colValue", cntLPT).Value = "仮想パラレルポートを見失いました"
                 End If
 
             Next
