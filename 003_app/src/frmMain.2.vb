@@ -21,7 +21,6 @@ Partial Public Class frmMain
 		End If
 		Dim wvpc As New clsWVPC
 		Dim infWVPC As clsWVPC._HostInfoEx = wvpc.HostInfo
-		Dim vmVM As clsWVPC._VirtualMachineEx = Nothing
 		' Rows 0 to 5 must stay in the same order as tabs 0 to 5, because clicking a row selects
 		' the tab with the same index and the reverse. IDE_GetState also writes slot n into row n.
 		dgv.Rows.Clear()

@@ -381,7 +381,6 @@ Partial Public Class frmMain
 
                     ' Slot controls can be edited only while the VM is powered off.
                     radOpt.Enabled = (vmVM.State = VMVMState.vmVMState_TurnedOff)
-                    radOpt.Enabled = (vmVM.State = VMVMState.vmVMState_TurnedOff)
                     cmbImg.Enabled = (vmVM.State = VMVMState.vmVMState_TurnedOff) And (cmbImg.Items.Count > 0)
                     btnImg.Enabled = (vmVM.State = VMVMState.vmVMState_TurnedOff)
 

@@ -24,10 +24,10 @@ Partial Public Class frmMain
                     Dim strName As String = "IDE" & i & "_CD_"
 
                     Dim tabPage As TabPage
-                    tabPage = CType(tabCat.TabPages("pge" & VisualBasicHelpers.Left(strName, 4)), TabPage)
+                    tabPage = tabCat.TabPages("pge" & VisualBasicHelpers.Left(strName, 4))
 
                     Dim con As Control
-                    con = CType(tabPage.Controls(VisualBasicHelpers.Left(strName, 5) & "pnlCD"), Control)
+                    con = tabPage.Controls(VisualBasicHelpers.Left(strName, 5) & "pnlCD")
 
                     Dim optNon As RadioButton
                     optNon = CType(con.Controls(strName & "optNon"), RadioButton)
@@ -129,7 +129,7 @@ Partial Public Class frmMain
                     Dim strName As String = "IDE" & i & "_CD_"
 
                     Dim con As Control
-                    con = CType(tabCat.TabPages("pge" & VisualBasicHelpers.Left(strName, 4)).Controls(VisualBasicHelpers.Left(strName, 5) & "pnlCD"), Control)
+                    con = tabCat.TabPages("pge" & VisualBasicHelpers.Left(strName, 4)).Controls(VisualBasicHelpers.Left(strName, 5) & "pnlCD")
 
                     Dim optNon As RadioButton
                     optNon = CType(con.Controls(strName & "optNon"), RadioButton)
@@ -260,7 +260,7 @@ Partial Public Class frmMain
         Dim strName As String = "FD_"
 
         Dim tabPage As TabPage
-        tabPage = CType(tabCat.TabPages("pge" & VisualBasicHelpers.Left(strName, 2)), TabPage)
+        tabPage = tabCat.TabPages("pge" & VisualBasicHelpers.Left(strName, 2))
 
         Dim optNon As RadioButton
         optNon = CType(tabPage.Controls(strName & "optNon"), RadioButton)
@@ -296,7 +296,7 @@ Partial Public Class frmMain
 
         If dlg = Windows.Forms.DialogResult.OK Then
             Dim tabPage As TabPage
-            tabPage = CType(tabCat.TabPages("pge" & VisualBasicHelpers.Left(strName, 2)), TabPage)
+            tabPage = tabCat.TabPages("pge" & VisualBasicHelpers.Left(strName, 2))
             ' The chosen file goes into the combo text and to the front of the recent list. The
             ' image option is then selected.
             tabPage.Controls(strName & "cmbImg").Text = FD_dlgImage.FileName
@@ -317,7 +317,6 @@ Partial Public Class frmMain
     ''' </summary>
     Private Sub FD_InitImg(ByVal strFullPath As String)
         Dim strBefore As String = ""
-        Dim i As Integer
 
         If VisualBasicHelpers.ValueOrDefault(strFullPath, "") <> "" Then
             For Each Str As String In Split(My.Settings.FD_FileList, ";")
@@ -337,7 +336,7 @@ Partial Public Class frmMain
 
         Dim cmb As ComboBox
         Dim tabPage As TabPage
-        tabPage = CType(tabCat.TabPages("pge" & VisualBasicHelpers.Left(strName, 2)), TabPage)
+        tabPage = tabCat.TabPages("pge" & VisualBasicHelpers.Left(strName, 2))
         cmb = CType(tabPage.Controls(strName & "cmbImg"), ComboBox)
 
         ' The combo items are cleared and refilled only when the stored list has content.
@@ -368,7 +367,7 @@ Partial Public Class frmMain
 
             Dim cmb As ComboBox
             Dim tabPage As TabPage
-            tabPage = CType(tabCat.TabPages("pge" & VisualBasicHelpers.Left(strName, 2)), TabPage)
+            tabPage = tabCat.TabPages("pge" & VisualBasicHelpers.Left(strName, 2))
             cmb = CType(tabPage.Controls(strName & "cmbDrv"), ComboBox)
             cmb.Items.Clear()
 
@@ -399,7 +398,7 @@ Partial Public Class frmMain
             Dim strName As String = "FD_"
 
             Dim tabPage As TabPage
-            tabPage = CType(tabCat.TabPages("pge" & VisualBasicHelpers.Left(strName, 2)), TabPage)
+            tabPage = tabCat.TabPages("pge" & VisualBasicHelpers.Left(strName, 2))
 
             Dim optNon As RadioButton
             optNon = CType(tabPage.Controls(strName & "optNon"), RadioButton)
@@ -475,7 +474,7 @@ Partial Public Class frmMain
                     Dim strName As String = "FD_"
 
                     Dim tabPage As TabPage
-                    tabPage = CType(tabCat.TabPages("pge" & VisualBasicHelpers.Left(strName, 2)), TabPage)
+                    tabPage = tabCat.TabPages("pge" & VisualBasicHelpers.Left(strName, 2))
 
                     Dim optNon As RadioButton
                     optNon = CType(tabPage.Controls(strName & "optNon"), RadioButton)
@@ -559,7 +558,7 @@ Partial Public Class frmMain
                     Dim strName As String = "FD_"
 
                     Dim tabPage As TabPage
-                    tabPage = CType(tabCat.TabPages("pge" & VisualBasicHelpers.Left(strName, 2)), TabPage)
+                    tabPage = tabCat.TabPages("pge" & VisualBasicHelpers.Left(strName, 2))
 
                     Dim optNon As RadioButton
                     optNon = CType(tabPage.Controls(strName & "optNon"), RadioButton)
@@ -676,7 +675,7 @@ Partial Public Class frmMain
         Dim strName As String = "LPT_"
 
         Dim tabPage As TabPage
-        tabPage = CType(tabCat.TabPages("pge" & VisualBasicHelpers.Left(strName, 3)), TabPage)
+        tabPage = tabCat.TabPages("pge" & VisualBasicHelpers.Left(strName, 3))
 
         Dim optNon As RadioButton
         optNon = CType(tabPage.Controls(strName & "optNon"), RadioButton)

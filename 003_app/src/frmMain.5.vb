@@ -92,11 +92,7 @@ Partial Public Class frmMain
                         Dim cmbDrv As ComboBox = CType(.Controls.Item(pfx & "cmbDrv"), ComboBox)
 
                         For Each vPX As vmParallelPort In vmVM.ParallelPorts
-                            Dim pName As String
-
-                            pName = CType(vPX, IVMParallelPort).Name
-
-                            With CType(vPX, IVMParallelPort)
+                            With vPX
                                 If VisualBasicHelpers.ValueOrDefault(.Name, "") = "" Then
                                     ' Grid row 5 holds this page's summary. Each port overwrites
                                     ' it, so with several ports the last one shown wins.
@@ -155,9 +151,9 @@ Partial Public Class frmMain
                             Dim cName As String             'コンボボックス
                             Dim bChg As Boolean             '変更あり
 
-                            pName = CType(vPX, IVMParallelPort).Name
+                            pName = vPX.Name
 
-                            With CType(vPX, IVMParallelPort)
+                            With vPX
                                 vName = CStr(VisualBasicHelpers.ValueOrDefault(.Name, ""))
                                 cName = cmbDrv.Text
 
@@ -167,7 +163,7 @@ Partial Public Class frmMain
                                     ' assigned below even if the disconnect failed.
                                     If vName.ToLower <> cName.ToLower Then
                                         Try
-                                            CType(vPX, IVMParallelPort).Name = ""
+                                            vPX.Name = ""
                                         Catch ex As Exception
                                             ' The log entry's message is the current time; the
                                             ' dialog shows the port's old name and the error text.
@@ -181,7 +177,7 @@ Partial Public Class frmMain
                                 ' the disconnect succeeded.
                                 If optNon.Checked = True Then
                                     Try
-                                        CType(vPX, IVMParallelPort).Name = ""
+                                        vPX.Name = ""
                                         Continue For
                                     Catch ex As Exception
                                         My.Application.Log.WriteException(ex, TraceEventType.Error, CStr(Now))
@@ -195,7 +191,7 @@ Partial Public Class frmMain
                                     ' disconnecting.
                                     If (vName = cName) = False Or (bChg = True) Then
                                         Try
-                                            CType(vPX, IVMParallelPort).Name = cmbDrv.Text
+                                            vPX.Name = cmbDrv.Text
                                         Catch ex As Exception
                                             My.Application.Log.WriteException(ex, TraceEventType.Error, CStr(Now))
                                             MsgBox("LPT " & pName & vbCrLf & ex.Message, MsgBoxStyle.Critical, "警告")

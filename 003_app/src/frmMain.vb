@@ -1,4 +1,3 @@
-Imports clsCommon.gral
 Imports System.Windows.Forms
 Imports System.ComponentModel
 
