@@ -106,12 +106,12 @@ Public Class frmCreateFloppyDiskImage
                 Else
                     Dim wvpc As New clsWVPC()
 
-                    ' The code passes 2 for 2HD and 1 for 2DD; if neither option is checked, no
-                    ' image is created.
+                    ' 2HD is a high density image and 2DD a low density one; if neither option is
+                    ' checked, no image is created.
                     If optFormat_2HD.Checked = True Then
-                        wvpc.CreateFloppyDiskImage(txtPath.Text & txtFile.Text, CType(2, Microsoft.VirtualPC.Interop.VMFloppyDiskImageType))
+                        wvpc.CreateFloppyDiskImage(txtPath.Text & txtFile.Text, Microsoft.VirtualPC.Interop.VMFloppyDiskImageType.vmFloppyDiskImage_HighDensity)
                     ElseIf optFormat_2DD.Checked = True Then
-                        wvpc.CreateFloppyDiskImage(txtPath.Text & txtFile.Text, CType(1, Microsoft.VirtualPC.Interop.VMFloppyDiskImageType))
+                        wvpc.CreateFloppyDiskImage(txtPath.Text & txtFile.Text, Microsoft.VirtualPC.Interop.VMFloppyDiskImageType.vmFloppyDiskImage_LowDensity)
                     End If
                 End If
 

@@ -31,10 +31,10 @@ Partial Public Class frmMain
                 ' slot that stays a hard disk when its chosen file differs (ignoring case) from the
                 ' attached disk's. It removes the device of the old type at this slot.
                 Dim strHDImg As String = tabCat.TabPages("pgeIDE" & i).Controls("IDE" & i & "_pnlHD").Controls("IDE" & i & "_HD_cmbImg").Text
-                If vDevc <> intDevN Or vDevc = 1 Then
+                If vDevc <> intDevN Or vDevc = VMDriveType.vmDriveType_HardDisk Then
                     Select Case vDevc
                         'HD削除
-                        Case 1
+                        Case VMDriveType.vmDriveType_HardDisk
                             If Not IsNothing(vmVM.HardDiskConnections) Then
                                 For Each conHD As VMHardDiskConnection In vmVM.HardDiskConnections
 
@@ -60,7 +60,7 @@ Partial Public Class frmMain
                                 Next
                             End If
 
-                        Case 2
+                        Case VMDriveType.vmDriveType_DVD
                             If Not IsNothing(vmVM.DVDROMDrives) Then
                                 For Each vdDVD As VMDVDDrive In vmVM.DVDROMDrives
 

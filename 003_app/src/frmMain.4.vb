@@ -57,21 +57,21 @@ Partial Public Class frmMain
                             ' other value leaves the row and controls unchanged. Exit For leaves
                             ' only the drive loop; the slot loop goes on.
                             Select Case CD_Drive.Attachment
-                                Case 0
+                                Case VMDVDDriveAttachmentType.vmDVDDrive_None
                                     dgv("colValue", cntIDE0 + i).Value = "DVD>ディスクなし"
                                     optNon.Checked = True
                                     ' Clear the image pick so a previous image does not look
                                     ' chosen for an empty drive.
                                     cmbImg.SelectedIndex = -1
                                     Exit For
-                                Case 1
+                                Case VMDVDDriveAttachmentType.vmDVDDrive_Image
                                     Dim strFil As String = CD_Drive.ImageFile
                                     dgv("colValue", cntIDE0 + i).Value = "DVD>" & strFil
                                     optImg.Checked = True
                                     cmbImg.Text = strFil
                                     CD_InitImg(strFil)
                                     Exit For
-                                Case 2
+                                Case VMDVDDriveAttachmentType.vmDVDDrive_HostDrive
                                     Dim strDrv As String = CD_Drive.HostDriveLetter
                                     dgv("colValue", cntIDE0 + i).Value = "DVD>" & strDrv & ":"
                                     optDrv.Checked = True
@@ -163,16 +163,16 @@ Partial Public Class frmMain
                             Valid = False
 
                             If optNon.Checked = True Then
-                                Flag = 0
+                                Flag = VMDVDDriveAttachmentType.vmDVDDrive_None
                             ElseIf optImg.Checked = True Then
-                                Flag = 1
+                                Flag = VMDVDDriveAttachmentType.vmDVDDrive_Image
                             ElseIf optDrv.Checked = True Then
-                                Flag = 2
+                                Flag = VMDVDDriveAttachmentType.vmDVDDrive_HostDrive
                             End If
 
                             'ディスク接続の変更チェック------------------------
                             Select Case CD_state
-                                Case 1 '変更ありの時は、一旦解除する
+                                Case VMDVDDriveAttachmentType.vmDVDDrive_Image '変更ありの時は、一旦解除する
                                     ' Paths are compared ignoring case. The same image typed in
                                     ' other letter case is not released and attached again. A
                                     ' change to another kind of attachment releases it too.
@@ -187,7 +187,7 @@ Partial Public Class frmMain
                                         ' is still tried, and its own error is shown as well.
                                         Valid = True
                                     End If
-                                Case 2 '変更ありの時は、一旦解除する
+                                Case VMDVDDriveAttachmentType.vmDVDDrive_HostDrive '変更ありの時は、一旦解除する
                                     ' The combo may hold "D:" or "D". The colon is removed so the
                                     ' text compares with the bare letter the drive reports.
                                     If CD_Drive.HostDriveLetter.ToLower <> Replace(cmbDrv.Text, ":", "").ToLower Or Flag <> CD_state Then
@@ -202,18 +202,18 @@ Partial Public Class frmMain
                             End Select
 
                             Select Case Flag
-                                Case 0 '選択＝なし 
+                                Case VMDVDDriveAttachmentType.vmDVDDrive_None '選択＝なし 
                                     ' Attachment is read again here because the change check above
                                     ' may already have released the drive.
                                     Select Case CD_Drive.Attachment
-                                        Case 1 '接続あり
+                                        Case VMDVDDriveAttachmentType.vmDVDDrive_Image '接続あり
                                             Call CD_Drive.ReleaseImage()
-                                        Case 2
+                                        Case VMDVDDriveAttachmentType.vmDVDDrive_HostDrive
                                             Call CD_Drive.ReleaseHostDrive()
                                         Case Else
                                             'なにもしない
                                     End Select
-                                Case 1 '選択＝ イメージ 
+                                Case VMDVDDriveAttachmentType.vmDVDDrive_Image '選択＝ イメージ 
                                     ' Attach only when the kind of attachment changed or the old
                                     ' one was released. If the same image or drive is already
                                     ' attached, it is left alone.
@@ -228,7 +228,7 @@ Partial Public Class frmMain
                                         End Try
                                         CD_InitImg(cmbImg.Text.ToLower)
                                     End If
-                                Case 2  '選択＝ドライブ
+                                Case VMDVDDriveAttachmentType.vmDVDDrive_HostDrive  '選択＝ドライブ
                                     If (CD_state <> Flag) Or Valid = True Then
                                         Try
                                             ' The host drive is passed as a bare letter, so "E:"
@@ -497,19 +497,19 @@ Partial Public Class frmMain
 
                         If i = Fdd_Number Then
                             Select Case Fdd_Db.Attachment
-                                Case 0
+                                Case VMFloppyDriveAttachmentType.vmFloppyDrive_None
                                     dgv("colValue", cntFD).Value = "接続なし"
                                     optNon.Checked = True
                                     cmbImg.SelectedIndex = -1
                                     Exit For
-                                Case 1
+                                Case VMFloppyDriveAttachmentType.vmFloppyDrive_Image
                                     Dim strFil As String = Fdd_Db.ImageFile
                                     dgv("colValue", cntFD).Value = strFil
                                     optImg.Checked = True
                                     cmbImg.Text = strFil
                                     FD_InitImg(strFil)
                                     Exit For
-                                Case 2
+                                Case VMFloppyDriveAttachmentType.vmFloppyDrive_HostDrive
                                     Dim strDrv As String = Fdd_Db.HostDriveLetter
                                     dgv("colValue", cntFD).Value = strDrv & ":"
                                     optDrv.Checked = True
@@ -584,16 +584,16 @@ Partial Public Class frmMain
                             Fdd_state = Fdd_Db.Attachment
 
                             If FD_optNon.Checked = True Then
-                                Flag = 0
+                                Flag = VMFloppyDriveAttachmentType.vmFloppyDrive_None
                             ElseIf FD_optImg.Checked = True Then
-                                Flag = 1
+                                Flag = VMFloppyDriveAttachmentType.vmFloppyDrive_Image
                             ElseIf FD_optDrv.Checked = True Then
-                                Flag = 2
+                                Flag = VMFloppyDriveAttachmentType.vmFloppyDrive_HostDrive
                             End If
 
                             'ディスク接続の変更チェック------------------------
                             Select Case Fdd_state
-                                Case 1 '変更ありの時は、一旦解除する
+                                Case VMFloppyDriveAttachmentType.vmFloppyDrive_Image '変更ありの時は、一旦解除する
                                     ' Image paths are compared ignoring case, as with the DVD
                                     ' slots, and another kind of attachment releases it too.
                                     If Fdd_Db.ImageFile.ToLower <> cmbImg.Text.ToLower Or Flag <> Fdd_state Then
@@ -607,7 +607,7 @@ Partial Public Class frmMain
                                         ' attach is still tried.
                                         Valid = True
                                     End If
-                                Case 2 '変更ありの時は、一旦解除する
+                                Case VMFloppyDriveAttachmentType.vmFloppyDrive_HostDrive '変更ありの時は、一旦解除する
                                     If Fdd_Db.HostDriveLetter.ToLower <> Replace(cmbDrv.Text, ":", "").ToLower Or Flag <> Fdd_state Then
                                         Try
                                             Fdd_Db.ReleaseHostDrive()
@@ -620,18 +620,18 @@ Partial Public Class frmMain
                             End Select
 
                             Select Case Flag
-                                Case 0 '選択＝なし 
+                                Case VMFloppyDriveAttachmentType.vmFloppyDrive_None '選択＝なし 
                                     ' Attachment is read again because the change check may
                                     ' already have released the drive.
                                     Select Case Fdd_Db.Attachment
-                                        Case 1 '接続あり
+                                        Case VMFloppyDriveAttachmentType.vmFloppyDrive_Image '接続あり
                                             Call Fdd_Db.ReleaseImage()
-                                        Case 2
+                                        Case VMFloppyDriveAttachmentType.vmFloppyDrive_HostDrive
                                             Call Fdd_Db.ReleaseHostDrive()
                                         Case Else
                                             'なにもしない
                                     End Select
-                                Case 1 '選択＝ イメージ 
+                                Case VMFloppyDriveAttachmentType.vmFloppyDrive_Image '選択＝ イメージ 
                                     If (Fdd_state <> Flag) Or Valid = True Then
                                         Try
                                             Fdd_Db.AttachImage(cmbImg.Text.ToLower)
@@ -643,7 +643,7 @@ Partial Public Class frmMain
                                         ' moves to the front of the recent list.
                                         FD_InitImg(cmbImg.Text.ToLower)
                                     End If
-                                Case 2  '選択＝ドライブ
+                                Case VMFloppyDriveAttachmentType.vmFloppyDrive_HostDrive  '選択＝ドライブ
                                     If (Fdd_state <> Flag) Or Valid = True Then
                                         Try
                                             ' The host drive is passed without its colon.
