@@ -36,10 +36,10 @@ Public Class frmCreateFloppyDiskImage
     ''' [参照] 
     ''' </summary>
     Private Sub btnPath_Click(sender As Object, e As EventArgs) Handles btnPath.Click
-        Dim intRet As DialogResult
+        Dim dlgResult As DialogResult
 
-        intRet = dlgFolder.ShowDialog()
-        If intRet = System.Windows.Forms.DialogResult.OK Then
+        dlgResult = dlgFolder.ShowDialog()
+        If dlgResult = System.Windows.Forms.DialogResult.OK Then
             Dim strPath As String = dlgFolder.SelectedPath()
             ' A trailing backslash is added so the path can be joined directly with the file name.
             If strPath.EndsWith("\") = False Then
@@ -284,7 +284,7 @@ Public Class frmCreateFloppyDiskImage
     ''' <summary>
     ''' タブが変更された時にアイコンを変更する
     ''' </summary>
-    Private Sub TabControl1_SelectedIndexChanged(sender As Object, e As EventArgs) Handles tabWiz.SelectedIndexChanged
+    Private Sub tabWiz_SelectedIndexChanged(sender As Object, e As EventArgs) Handles tabWiz.SelectedIndexChanged
         '選択された以外すべてのタブの画像を変更する
         For Each t As TabPage In tabWiz.TabPages
             ' Image 1 (grey arrow) marks the other pages; image 0 (green arrow) marks the selected

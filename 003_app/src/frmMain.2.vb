@@ -86,12 +86,12 @@ Partial Public Class frmMain
 	Private Sub btnApply_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnApply.Click
 		' All four validators are called before the combined check, so each one runs even when an
 		' earlier one fails.
-		Dim boolDeviceValid As Boolean, boolFdValid As Boolean, boolCdValid As Boolean, boolHdValid As Boolean
-		boolDeviceValid = LPT_Valid()
+		Dim boolLptValid As Boolean, boolFdValid As Boolean, boolCdValid As Boolean, boolHdValid As Boolean
+		boolLptValid = LPT_Valid()
 		boolFdValid = FD_Valid()
 		boolCdValid = CD_Valid()
 		boolHdValid = HD_Valid()
-		If boolDeviceValid = False Or boolFdValid = False Or boolCdValid = False Or boolHdValid = False Then
+		If boolLptValid = False Or boolFdValid = False Or boolCdValid = False Or boolHdValid = False Then
 			Exit Sub
 		End If
 		Dim wvpc As New clsWVPC
@@ -255,10 +255,10 @@ Partial Public Class frmMain
 			' AttachedDriveTypes is indexed by slot 0 to 3. Each value is used directly as the
 			' combo index, so the combo items must stay in the order none, hard disk, DVD to match
 			' values 0, 1 and 2.
-			Dim idx As Object = vmVM.AttachedDriveTypes
+			Dim vType As Object = vmVM.AttachedDriveTypes
 			For intIDE As Integer = 0 To 3
 				Dim cmbDevice As ComboBox = tabCat.TabPages("pgeIDE" & intIDE).Controls("IDE" & intIDE & "_cmbDevice")
-				cmbDevice.SelectedIndex = idx(intIDE)
+				cmbDevice.SelectedIndex = vType(intIDE)
 				' The attached device can only be changed while the machine is turned off.
 				cmbDevice.Enabled = (vmVM.State = VMVMState.vmVMState_TurnedOff)
 				Select Case cmbDevice.SelectedIndex

@@ -16,7 +16,7 @@ Partial Public Class frmMain
             Dim cmbDevc As ComboBox
 
             Dim strPref As String
-            Dim intBusN, intDevN As Integer
+            Dim intSlot, intBusN, intDevN As Integer
             Dim blnChgd As Boolean
 
 
@@ -39,17 +39,16 @@ Partial Public Class frmMain
                                 For Each conHD As VMHardDiskConnection In vmVM.HardDiskConnections
 
                                     ' Slot index is bus * 2 + device; for example, bus 1 device 0
-                                    ' is slot 2. intBusN holds this slot index, not the bus
-                                    ' number, and the message shows the slot index.
-                                    intBusN = conHD.BusNumber * 2 + conHD.DeviceNumber
+                                    ' is slot 2. The message shows the slot index.
+                                    intSlot = conHD.BusNumber * 2 + conHD.DeviceNumber
 
-                                    If i = intBusN AndAlso (vDevc <> intDevN OrElse conHD.HardDisk.File.ToLower <> strHDImg.ToLower) Then
+                                    If i = intSlot AndAlso (vDevc <> intDevN OrElse conHD.HardDisk.File.ToLower <> strHDImg.ToLower) Then
                                         Try
                                             vmVM.RemoveHardDiskConnection(conHD)
 
                                         Catch err As Exception
                                             My.Application.Log.WriteException(err, TraceEventType.Error, Now)
-                                            MsgBox("IDE " & intBusN & vbCrLf & err.Message, MsgBoxStyle.Critical, "警告")
+                                            MsgBox("IDE " & intSlot & vbCrLf & err.Message, MsgBoxStyle.Critical, "警告")
                                         End Try
 
                                         ' Set even when the removal threw, so this slot's new
@@ -64,15 +63,15 @@ Partial Public Class frmMain
                             If Not IsNothing(vmVM.DVDROMDrives) Then
                                 For Each vdDVD As VMDVDDrive In vmVM.DVDROMDrives
 
-                                    intBusN = vdDVD.BusNumber * 2 + vdDVD.DeviceNumber
+                                    intSlot = vdDVD.BusNumber * 2 + vdDVD.DeviceNumber
 
-                                    If i = intBusN Then
+                                    If i = intSlot Then
                                         Try
                                             vmVM.RemoveDVDROMDrive(vdDVD)
 
                                         Catch err As Exception
                                             My.Application.Log.WriteException(err, TraceEventType.Error, Now)
-                                            MsgBox("IDE " & intBusN & vbCrLf & err.Message, MsgBoxStyle.Critical, "警告")
+                                            MsgBox("IDE " & intSlot & vbCrLf & err.Message, MsgBoxStyle.Critical, "警告")
                                         End Try
 
                                         blnChgd = True
@@ -90,16 +89,16 @@ Partial Public Class frmMain
                         If Not IsNothing(vmVM.HardDiskConnections) Then
                             For Each conHD As VMHardDiskConnection In vmVM.HardDiskConnections
 
-                                intBusN = conHD.BusNumber * 2 + conHD.DeviceNumber
+                                intSlot = conHD.BusNumber * 2 + conHD.DeviceNumber
 
-                                If i = intBusN Then
+                                If i = intSlot Then
                                     Try
                                         vmVM.RemoveHardDiskConnection(conHD)
                                         Exit For
 
                                     Catch err As Exception
                                         My.Application.Log.WriteException(err, TraceEventType.Error, Now)
-                                        MsgBox("IDE " & intBusN & vbCrLf & err.Message, MsgBoxStyle.Critical, "警告")
+                                        MsgBox("IDE " & intSlot & vbCrLf & err.Message, MsgBoxStyle.Critical, "警告")
                                     End Try
                                 End If
                             Next
@@ -108,16 +107,16 @@ Partial Public Class frmMain
                         If Not IsNothing(vmVM.DVDROMDrives) Then
                             For Each vdDVD As VMDVDDrive In vmVM.DVDROMDrives
 
-                                intBusN = vdDVD.BusNumber * 2 + vdDVD.DeviceNumber
+                                intSlot = vdDVD.BusNumber * 2 + vdDVD.DeviceNumber
 
-                                If i = intBusN Then
+                                If i = intSlot Then
                                     Try
                                         vmVM.RemoveDVDROMDrive(vdDVD)
                                         Exit For
 
                                     Catch err As Exception
                                         My.Application.Log.WriteException(err, TraceEventType.Error, Now)
-                                        MsgBox("IDE " & intBusN & vbCrLf & err.Message, MsgBoxStyle.Critical, "警告")
+                                        MsgBox("IDE " & intSlot & vbCrLf & err.Message, MsgBoxStyle.Critical, "警告")
                                     End Try
                                 End If
                             Next
@@ -311,7 +310,7 @@ Partial Public Class frmMain
         'IDE状態
         If Not IsNothing(vmVM) Then
             Dim strPref, strFile As String
-            Dim intBusN As Integer
+            Dim intSlot As Integer
             Dim radOpt As RadioButton
             Dim btnImg As Button
             Dim cmbImg, cmbPrnt As ComboBox
@@ -338,9 +337,9 @@ Partial Public Class frmMain
 
                     For Each conHD As VMHardDiskConnection In vmVM.HardDiskConnections
 
-                        intBusN = conHD.BusNumber * 2 + conHD.DeviceNumber
+                        intSlot = conHD.BusNumber * 2 + conHD.DeviceNumber
 
-                        If j = intBusN Then
+                        If j = intSlot Then
                             Dim VHD As VMHardDisk = conHD.HardDisk
                             strFile = VHD.File
 

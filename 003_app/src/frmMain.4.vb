@@ -120,7 +120,7 @@ Partial Public Class frmMain
         If IsNothing(vmVM) = False Then
 
             Dim i As Integer
-            Dim Valid As Boolean
+            Dim Released As Boolean
 
             For i = 0 To 3
 
@@ -149,7 +149,7 @@ Partial Public Class frmMain
                     Dim CD_Drive As VMDVDDrive
                     Dim CD_Number As Integer
                     Dim CD_state As Integer
-                    Dim Flag As Integer
+                    Dim Choice As Integer
 
                     For Each CD_Drive In vmVM.DVDROMDrives
                         CD_Number = CD_Drive.BusNumber * 2 + CD_Drive.DeviceNumber
@@ -158,16 +158,16 @@ Partial Public Class frmMain
                             ' Keep the state from before any release. The attach step compares the
                             ' chosen option against it.
                             CD_state = CD_Drive.Attachment
-                            ' Valid records that the old attachment was released because it
-                            ' differed, so the chosen one must be attached again.
-                            Valid = False
+                            ' Released records that the old attachment differed and was released,
+                            ' so the chosen one must be attached again.
+                            Released = False
 
                             If optNon.Checked = True Then
-                                Flag = VMDVDDriveAttachmentType.vmDVDDrive_None
+                                Choice = VMDVDDriveAttachmentType.vmDVDDrive_None
                             ElseIf optImg.Checked = True Then
-                                Flag = VMDVDDriveAttachmentType.vmDVDDrive_Image
+                                Choice = VMDVDDriveAttachmentType.vmDVDDrive_Image
                             ElseIf optDrv.Checked = True Then
-                                Flag = VMDVDDriveAttachmentType.vmDVDDrive_HostDrive
+                                Choice = VMDVDDriveAttachmentType.vmDVDDrive_HostDrive
                             End If
 
                             'ディスク接続の変更チェック------------------------
@@ -176,7 +176,7 @@ Partial Public Class frmMain
                                     ' Paths are compared ignoring case. The same image typed in
                                     ' other letter case is not released and attached again. A
                                     ' change to another kind of attachment releases it too.
-                                    If CD_Drive.ImageFile.ToLower <> cmbImg.Text.ToLower Or Flag <> CD_state Then
+                                    If CD_Drive.ImageFile.ToLower <> cmbImg.Text.ToLower Or Choice <> CD_state Then
                                         Try
                                             CD_Drive.ReleaseImage()
                                         Catch ex As Exception
@@ -185,23 +185,23 @@ Partial Public Class frmMain
                                         End Try
                                         ' This is set even when the release threw. The new attach
                                         ' is still tried, and its own error is shown as well.
-                                        Valid = True
+                                        Released = True
                                     End If
                                 Case VMDVDDriveAttachmentType.vmDVDDrive_HostDrive '変更ありの時は、一旦解除する
                                     ' The combo may hold "D:" or "D". The colon is removed so the
                                     ' text compares with the bare letter the drive reports.
-                                    If CD_Drive.HostDriveLetter.ToLower <> Replace(cmbDrv.Text, ":", "").ToLower Or Flag <> CD_state Then
+                                    If CD_Drive.HostDriveLetter.ToLower <> Replace(cmbDrv.Text, ":", "").ToLower Or Choice <> CD_state Then
                                         Try
                                             CD_Drive.ReleaseHostDrive()
                                         Catch ex As Exception
                                             My.Application.Log.WriteException(ex, TraceEventType.Error, Now)
                                             MsgBox("DVD " & CD_Number & vbCrLf & ex.Message, MsgBoxStyle.Critical + MsgBoxStyle.OkOnly, "警告")
                                         End Try
-                                        Valid = True
+                                        Released = True
                                     End If
                             End Select
 
-                            Select Case Flag
+                            Select Case Choice
                                 Case VMDVDDriveAttachmentType.vmDVDDrive_None '選択＝なし 
                                     ' Attachment is read again here because the change check above
                                     ' may already have released the drive.
@@ -217,7 +217,7 @@ Partial Public Class frmMain
                                     ' Attach only when the kind of attachment changed or the old
                                     ' one was released. If the same image or drive is already
                                     ' attached, it is left alone.
-                                    If (CD_state <> Flag) Or Valid = True Then
+                                    If (CD_state <> Choice) Or Released = True Then
                                         Try
                                             ' The image path is attached lowercased, matching the
                                             ' comparison above.
@@ -229,7 +229,7 @@ Partial Public Class frmMain
                                         CD_InitImg(cmbImg.Text.ToLower)
                                     End If
                                 Case VMDVDDriveAttachmentType.vmDVDDrive_HostDrive  '選択＝ドライブ
-                                    If (CD_state <> Flag) Or Valid = True Then
+                                    If (CD_state <> Choice) Or Released = True Then
                                         Try
                                             ' The host drive is passed as a bare letter, so "E:"
                                             ' becomes "E".
@@ -468,7 +468,7 @@ Partial Public Class frmMain
 
             For i = 0 To 0
                 If IsNothing(vmVM.FloppyDrives) = False Then
-                    Dim Fdd_Db As VMFloppyDrive
+                    Dim Fdd_Drive As VMFloppyDrive
                     Dim Fdd_Number As Integer
 
                     Dim strName As String = "FD_"
@@ -491,26 +491,26 @@ Partial Public Class frmMain
                     Dim cmbDrv As ComboBox
                     cmbDrv = CType(tabPage.Controls(strName & "cmbDrv"), ComboBox)
 
-                    For Each Fdd_Db In vmVM.FloppyDrives
+                    For Each Fdd_Drive In vmVM.FloppyDrives
                         ' Only drive number 0 is shown. Drives with any other number are skipped.
-                        Fdd_Number = Fdd_Db.DriveNumber
+                        Fdd_Number = Fdd_Drive.DriveNumber
 
                         If i = Fdd_Number Then
-                            Select Case Fdd_Db.Attachment
+                            Select Case Fdd_Drive.Attachment
                                 Case VMFloppyDriveAttachmentType.vmFloppyDrive_None
                                     dgv("colValue", cntFD).Value = "接続なし"
                                     optNon.Checked = True
                                     cmbImg.SelectedIndex = -1
                                     Exit For
                                 Case VMFloppyDriveAttachmentType.vmFloppyDrive_Image
-                                    Dim strFil As String = Fdd_Db.ImageFile
+                                    Dim strFil As String = Fdd_Drive.ImageFile
                                     dgv("colValue", cntFD).Value = strFil
                                     optImg.Checked = True
                                     cmbImg.Text = strFil
                                     FD_InitImg(strFil)
                                     Exit For
                                 Case VMFloppyDriveAttachmentType.vmFloppyDrive_HostDrive
-                                    Dim strDrv As String = Fdd_Db.HostDriveLetter
+                                    Dim strDrv As String = Fdd_Drive.HostDriveLetter
                                     dgv("colValue", cntFD).Value = strDrv & ":"
                                     optDrv.Checked = True
                                     cmbDrv.Text = strDrv & ":"
@@ -545,15 +545,15 @@ Partial Public Class frmMain
     Private Sub FD_Apply(ByVal vmApp As clsWVPC, ByVal vmVM As clsWVPC._VirtualMachineEx)
         If IsNothing(vmVM) = False Then
             Dim i As Integer
-            ' Valid starts False, and the loop runs once, so no earlier value carries over.
-            Dim Valid As Boolean
+            ' Released starts False, and the loop runs once, so no earlier value carries over.
+            Dim Released As Boolean
 
             For i = 0 To 0
                 If IsNothing(vmVM.FloppyDrives) = False Then
-                    Dim Fdd_Db As VMFloppyDrive
+                    Dim Fdd_Drive As VMFloppyDrive
                     Dim Fdd_Number As Integer
                     Dim Fdd_state As Integer
-                    Dim Flag As Integer
+                    Dim Choice As Integer
 
                     Dim strName As String = "FD_"
 
@@ -575,20 +575,20 @@ Partial Public Class frmMain
                     Dim cmbDrv As ComboBox
                     cmbDrv = CType(tabPage.Controls(strName & "cmbDrv"), ComboBox)
 
-                    For Each Fdd_Db In vmVM.FloppyDrives
-                        Fdd_Number = Fdd_Db.DriveNumber
+                    For Each Fdd_Drive In vmVM.FloppyDrives
+                        Fdd_Number = Fdd_Drive.DriveNumber
 
                         If i = Fdd_Number Then
                             ' Keep the state from before any release for the attach comparison
                             ' below.
-                            Fdd_state = Fdd_Db.Attachment
+                            Fdd_state = Fdd_Drive.Attachment
 
                             If FD_optNon.Checked = True Then
-                                Flag = VMFloppyDriveAttachmentType.vmFloppyDrive_None
+                                Choice = VMFloppyDriveAttachmentType.vmFloppyDrive_None
                             ElseIf FD_optImg.Checked = True Then
-                                Flag = VMFloppyDriveAttachmentType.vmFloppyDrive_Image
+                                Choice = VMFloppyDriveAttachmentType.vmFloppyDrive_Image
                             ElseIf FD_optDrv.Checked = True Then
-                                Flag = VMFloppyDriveAttachmentType.vmFloppyDrive_HostDrive
+                                Choice = VMFloppyDriveAttachmentType.vmFloppyDrive_HostDrive
                             End If
 
                             'ディスク接続の変更チェック------------------------
@@ -596,45 +596,45 @@ Partial Public Class frmMain
                                 Case VMFloppyDriveAttachmentType.vmFloppyDrive_Image '変更ありの時は、一旦解除する
                                     ' Image paths are compared ignoring case, as with the DVD
                                     ' slots, and another kind of attachment releases it too.
-                                    If Fdd_Db.ImageFile.ToLower <> cmbImg.Text.ToLower Or Flag <> Fdd_state Then
+                                    If Fdd_Drive.ImageFile.ToLower <> cmbImg.Text.ToLower Or Choice <> Fdd_state Then
                                         Try
-                                            Fdd_Db.ReleaseImage()
+                                            Fdd_Drive.ReleaseImage()
                                         Catch ex As Exception
                                             My.Application.Log.WriteException(ex, TraceEventType.Error, Now)
                                             MsgBox("FD " & Fdd_Number & vbCrLf & ex.Message, MsgBoxStyle.Critical + MsgBoxStyle.OkOnly, "警告")
                                         End Try
                                         ' This is set even when the release threw, so the new
                                         ' attach is still tried.
-                                        Valid = True
+                                        Released = True
                                     End If
                                 Case VMFloppyDriveAttachmentType.vmFloppyDrive_HostDrive '変更ありの時は、一旦解除する
-                                    If Fdd_Db.HostDriveLetter.ToLower <> Replace(cmbDrv.Text, ":", "").ToLower Or Flag <> Fdd_state Then
+                                    If Fdd_Drive.HostDriveLetter.ToLower <> Replace(cmbDrv.Text, ":", "").ToLower Or Choice <> Fdd_state Then
                                         Try
-                                            Fdd_Db.ReleaseHostDrive()
+                                            Fdd_Drive.ReleaseHostDrive()
                                         Catch ex As Exception
                                             My.Application.Log.WriteException(ex, TraceEventType.Error, Now)
                                             MsgBox("FD " & Fdd_Number & vbCrLf & ex.Message, MsgBoxStyle.Critical + MsgBoxStyle.OkOnly, "警告")
                                         End Try
-                                        Valid = True
+                                        Released = True
                                     End If
                             End Select
 
-                            Select Case Flag
+                            Select Case Choice
                                 Case VMFloppyDriveAttachmentType.vmFloppyDrive_None '選択＝なし 
                                     ' Attachment is read again because the change check may
                                     ' already have released the drive.
-                                    Select Case Fdd_Db.Attachment
+                                    Select Case Fdd_Drive.Attachment
                                         Case VMFloppyDriveAttachmentType.vmFloppyDrive_Image '接続あり
-                                            Call Fdd_Db.ReleaseImage()
+                                            Call Fdd_Drive.ReleaseImage()
                                         Case VMFloppyDriveAttachmentType.vmFloppyDrive_HostDrive
-                                            Call Fdd_Db.ReleaseHostDrive()
+                                            Call Fdd_Drive.ReleaseHostDrive()
                                         Case Else
                                             'なにもしない
                                     End Select
                                 Case VMFloppyDriveAttachmentType.vmFloppyDrive_Image '選択＝ イメージ 
-                                    If (Fdd_state <> Flag) Or Valid = True Then
+                                    If (Fdd_state <> Choice) Or Released = True Then
                                         Try
-                                            Fdd_Db.AttachImage(cmbImg.Text.ToLower)
+                                            Fdd_Drive.AttachImage(cmbImg.Text.ToLower)
                                         Catch ex As Exception
                                             My.Application.Log.WriteException(ex, TraceEventType.Error, Now)
                                             MsgBox("FD " & Fdd_Number & vbCrLf & ex.Message, MsgBoxStyle.Critical + MsgBoxStyle.OkOnly, "警告")
@@ -644,10 +644,10 @@ Partial Public Class frmMain
                                         FD_InitImg(cmbImg.Text.ToLower)
                                     End If
                                 Case VMFloppyDriveAttachmentType.vmFloppyDrive_HostDrive  '選択＝ドライブ
-                                    If (Fdd_state <> Flag) Or Valid = True Then
+                                    If (Fdd_state <> Choice) Or Released = True Then
                                         Try
                                             ' The host drive is passed without its colon.
-                                            Fdd_Db.AttachHostDrive(Replace(cmbDrv.Text, ":", ""))
+                                            Fdd_Drive.AttachHostDrive(Replace(cmbDrv.Text, ":", ""))
                                         Catch ex As Exception
                                             My.Application.Log.WriteException(ex, TraceEventType.Error, Now)
                                             MsgBox("FD " & Fdd_Number & vbCrLf & ex.Message, MsgBoxStyle.Critical + MsgBoxStyle.OkOnly, "警告")

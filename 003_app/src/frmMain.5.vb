@@ -36,7 +36,7 @@ Partial Public Class frmMain
     ''' empty. If neither option is checked, it returns False.
     ''' </summary>
     Private Function LPT_Valid()
-        Dim flgB As Boolean = True
+        Dim valid As Boolean = True
         Dim pfx As String
 
         ' A single pass, so Exit For can leave early on failure.
@@ -50,22 +50,22 @@ Partial Public Class frmMain
                 Dim cmbDrv As ComboBox = CType(.Controls.Item(pfx & "cmbDrv"), ComboBox)
 
                 If optNon.Checked Then
-                    flgB = True
+                    valid = True
                 ElseIf optDrv.Checked Then
                     If VisualBasicHelpers.ValueOrDefault(cmbDrv.Text, "") <> "" Then
                         Call err.SetError(cmbDrv, "")
-                        flgB = True
+                        valid = True
                     Else
                         Call err.SetError(cmbDrv, "選択してください")
-                        flgB = False
+                        valid = False
                     End If
                 Else
-                    flgB = False
+                    valid = False
                 End If
 
             End With
 
-            If flgB = False Then
+            If valid = False Then
                 ' On failure, switches to tab index 5 before returning False.
                 tabCat.SelectedIndex = cntLPT
                 Exit For
@@ -73,7 +73,7 @@ Partial Public Class frmMain
 
         Next
 
-        Return flgB
+        Return valid
 
     End Function
 
