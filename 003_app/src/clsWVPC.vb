@@ -20,7 +20,7 @@ Public Class clsWVPC
     ''' positive index, so the first call, and the first after New or after a machine is created,
     ''' deleted, registered, unregistered or started, always builds a wrapper.
     ''' </summary>
-    Private Shared _vmVMIdx As String = CStr(-1)
+    Private Shared _vmVMIdx As String = "-1"
     Private Shared _vmVirtualMachines As IVMVirtualMachineCollection = Nothing
     Private Shared _vmVirtualNetworks As IVMVirtualNetworkCollection = Nothing
 
@@ -30,7 +30,7 @@ Public Class clsWVPC
     ''' once and returned as-is by VirtualMachines, VirtualNetworks, USBDeviceCollection and Tasks.
     ''' </summary>
     Public Sub New()
-        _vmVMIdx = CStr(-1)
+        _vmVMIdx = "-1"
         _vmVirtualPC = New VMVirtualPCClass
         _vmVirtualMachines = _vmVirtualPC.VirtualMachines
         _vmVirtualNetworks = _vmVirtualPC.VirtualNetworks
@@ -98,7 +98,7 @@ Public Class clsWVPC
 
     Public Function CreateVirtualMachine(configurationName As String, configurationPath As String) As VMVirtualMachine
         Try
-            _vmVMIdx = CStr(-1)
+            _vmVMIdx = "-1"
             Return _vmVirtualPC.CreateVirtualMachine(configurationName, configurationPath)
         Catch ex As Exception
             Throw
@@ -116,7 +116,7 @@ Public Class clsWVPC
 
     Public Sub DeleteVirtualMachine(VirtualMachine As VMVirtualMachine)
         Try
-            _vmVMIdx = CStr(-1)
+            _vmVMIdx = "-1"
             _vmVirtualPC.DeleteVirtualMachine(VirtualMachine)
         Catch ex As Exception
             Throw
@@ -261,7 +261,7 @@ Public Class clsWVPC
 
     Public Function RegisterVirtualMachine(configurationName As String, configurationPath As String) As VMVirtualMachine
         Try
-            _vmVMIdx = CStr(-1)
+            _vmVMIdx = "-1"
             Return _vmVirtualPC.RegisterVirtualMachine(configurationName, configurationPath)
         Catch ex As Exception
             Throw
@@ -338,7 +338,7 @@ Public Class clsWVPC
     Public Sub UnregisterVirtualMachine(VirtualMachine As VMVirtualMachine)
         ' Unlike its neighbours, this call has no Try block. Errors reach the caller the same way
         ' either way.
-        _vmVMIdx = CStr(-1)
+        _vmVMIdx = "-1"
         _vmVirtualPC.UnregisterVirtualMachine(VirtualMachine)
     End Sub
 
@@ -493,91 +493,91 @@ Public Class clsWVPC
 
         Public ReadOnly Property LogicalProcessorCount As Integer
             Get
-                Return DirectCast(_vmVMHostInfo, IVMHostInfo).LogicalProcessorCount
+                Return _vmVMHostInfo.LogicalProcessorCount
             End Get
         End Property
 
         Public ReadOnly Property PhysicalProcessorCount As Integer
             Get
-                Return DirectCast(_vmVMHostInfo, IVMHostInfo).PhysicalProcessorCount
+                Return _vmVMHostInfo.PhysicalProcessorCount
             End Get
         End Property
 
         Public ReadOnly Property ProcessorFeaturesString() As String
             Get
-                Return DirectCast(_vmVMHostInfo, IVMHostInfo).ProcessorFeaturesString
+                Return _vmVMHostInfo.ProcessorFeaturesString
             End Get
         End Property
 
         Public ReadOnly Property ProcessorManufacturerString() As String
             Get
-                Return DirectCast(_vmVMHostInfo, IVMHostInfo).ProcessorManufacturerString
+                Return _vmVMHostInfo.ProcessorManufacturerString
             End Get
         End Property
 
         Public ReadOnly Property ProcessorSpeed() As Integer
             Get
-                Return DirectCast(_vmVMHostInfo, IVMHostInfo).ProcessorSpeed
+                Return _vmVMHostInfo.ProcessorSpeed
             End Get
         End Property
 
         Public ReadOnly Property ProcessorSpeedString() As String
             Get
-                Return DirectCast(_vmVMHostInfo, IVMHostInfo).ProcessorSpeedString
+                Return _vmVMHostInfo.ProcessorSpeedString
             End Get
         End Property
 
         Public ReadOnly Property ProcessorVersionString() As String
             Get
-                Return DirectCast(_vmVMHostInfo, IVMHostInfo).ProcessorVersionString
+                Return _vmVMHostInfo.ProcessorVersionString
             End Get
         End Property
 
         Public ReadOnly Property MMX As Boolean
             Get
-                Return DirectCast(_vmVMHostInfo, IVMHostInfo).MMX
+                Return _vmVMHostInfo.MMX
             End Get
         End Property
 
         Public ReadOnly Property ThreeDNow As Boolean
             Get
-                Return DirectCast(_vmVMHostInfo, IVMHostInfo).ThreeDNow
+                Return _vmVMHostInfo.ThreeDNow
             End Get
         End Property
 
         Public ReadOnly Property SSE As Boolean
             Get
-                Return DirectCast(_vmVMHostInfo, IVMHostInfo).SSE
+                Return _vmVMHostInfo.SSE
             End Get
         End Property
 
         Public ReadOnly Property SSE2 As Boolean
             Get
-                Return DirectCast(_vmVMHostInfo, IVMHostInfo).SSE2
+                Return _vmVMHostInfo.SSE2
             End Get
         End Property
 
         Public ReadOnly Property Memory As Object
             Get
-                Return DirectCast(_vmVMHostInfo, IVMHostInfo).Memory
+                Return _vmVMHostInfo.Memory
             End Get
         End Property
 
         Public ReadOnly Property MemoryTotalString() As String
             Get
-                Return DirectCast(_vmVMHostInfo, IVMHostInfo).MemoryTotalString
+                Return _vmVMHostInfo.MemoryTotalString
             End Get
         End Property
 
         Public ReadOnly Property MemoryAvail() As Object
             Get
-                Return DirectCast(_vmVMHostInfo, IVMHostInfo).MemoryAvail
+                Return _vmVMHostInfo.MemoryAvail
             End Get
         End Property
 
         Public ReadOnly Property MemoryAvailString() As String
             Get
-                Return DirectCast(_vmVMHostInfo, IVMHostInfo).MemoryAvailString
+                Return _vmVMHostInfo.MemoryAvailString
             End Get
         End Property
 
@@ -589,7 +589,7 @@ Public Class clsWVPC
 
                 ' The COM call returns one character code per drive. Chr turns each code into its
                 ' letter and a colon is appended, so 68 becomes "D:".
-                lArr = DirectCast(DirectCast(_vmVMHostInfo, IVMHostInfo).DVDDrives, Object())
+                lArr = DirectCast(_vmVMHostInfo.DVDDrives, Object())
                 ' The result is sized to match lArr. An empty array has UBound -1, so the result
                 ' is an empty array and the loop does not run.
                 ReDim dvdLetters(UBound(lArr))
@@ -611,7 +611,7 @@ Public Class clsWVPC
 
                 ' Same conversion as DVDDrives: each character code becomes a letter plus a colon,
                 ' so 65 becomes "A:".
-                lArr = DirectCast(DirectCast(_vmVMHostInfo, IVMHostInfo).FloppyDrives, Object())
+                lArr = DirectCast(_vmVMHostInfo.FloppyDrives, Object())
                 ReDim floppyLetters(UBound(lArr))
                 For i = LBound(lArr) To UBound(lArr)
                     floppyLetters(i) = Chr(lArr(i)) & ":"
@@ -625,7 +625,7 @@ Public Class clsWVPC
             Get
                 Dim s As String
 
-                s = DirectCast(_vmVMHostInfo, IVMHostInfo).OperatingSystem
+                s = _vmVMHostInfo.OperatingSystem
                 ' The COM string carries the HTML entity for the registered sign. It is replaced
                 ' with "(R)" so the name reads as plain text, e.g. "Windows&reg; 7" becomes
                 ' "Windows(R) 7". Other entities are left as they are.
@@ -637,31 +637,31 @@ Public Class clsWVPC
 
         Public ReadOnly Property OSMajorVersion() As Integer
             Get
-                Return DirectCast(_vmVMHostInfo, IVMHostInfo).OSMajorVersion
+                Return _vmVMHostInfo.OSMajorVersion
             End Get
         End Property
 
         Public ReadOnly Property OSMinorVersion() As Integer
             Get
-                Return DirectCast(_vmVMHostInfo, IVMHostInfo).OSMinorVersion
+                Return _vmVMHostInfo.OSMinorVersion
             End Get
         End Property
 
         Public ReadOnly Property OSServicePackString() As String
             Get
-                Return DirectCast(_vmVMHostInfo, IVMHostInfo).OSServicePackString
+                Return _vmVMHostInfo.OSServicePackString
             End Get
         End Property
 
         Public ReadOnly Property OSVersionString() As String
             Get
-                Return DirectCast(_vmVMHostInfo, IVMHostInfo).OSVersionString
+                Return _vmVMHostInfo.OSVersionString
             End Get
         End Property
 
         Public ReadOnly Property UTCTime As Date
             Get
-                Return DirectCast(_vmVMHostInfo, IVMHostInfo).UTCTime
+                Return _vmVMHostInfo.UTCTime
             End Get
         End Property
 
@@ -671,25 +671,25 @@ Public Class clsWVPC
 
         Public ReadOnly Property NetworkAdapters() As Object
             Get
-                Return DirectCast(_vmVMHostInfo, IVMHostInfo).NetworkAdapters
+                Return _vmVMHostInfo.NetworkAdapters
             End Get
         End Property
 
         Public ReadOnly Property NetworkAddresses() As Object
             Get
-                Return DirectCast(_vmVMHostInfo, IVMHostInfo).NetworkAddresses
+                Return _vmVMHostInfo.NetworkAddresses
             End Get
         End Property
 
         Public ReadOnly Property ParallelPort() As String
             Get
-                Return DirectCast(_vmVMHostInfo, IVMHostInfo).ParallelPort
+                Return _vmVMHostInfo.ParallelPort
             End Get
         End Property
 
         Public ReadOnly Property SerialPorts() As String
             Get
-                Return DirectCast(_vmVMHostInfo, IVMHostInfo).SerialPorts
+                Return _vmVMHostInfo.SerialPorts
             End Get
         End Property
 
@@ -1245,7 +1245,7 @@ Public Class clsWVPC
 
         Public Property ShutdownActionOnQuit() As VMShutdownAction
             Get
-                Return DirectCast(_vmVirtualMachine.ShutdownActionOnQuit, VMShutdownAction)
+                Return _vmVirtualMachine.ShutdownActionOnQuit
             End Get
 
             Set(ByVal value As VMShutdownAction)
@@ -1263,7 +1263,7 @@ Public Class clsWVPC
 
         Public Function Startup() As VMTask
             Try
-                _vmVMIdx = CStr(-1)
+                _vmVMIdx = "-1"
                 Return _vmVirtualMachine.Startup()
             Catch ex As Exception
                 Throw
@@ -1272,7 +1272,7 @@ Public Class clsWVPC
 
         Public Function Startup2(startupOption As VMStartupOption) As VMTask
             Try
-                _vmVMIdx = CStr(-1)
+                _vmVMIdx = "-1"
                 Return _vmVirtualMachine.Startup2(startupOption)
             Catch ex As Exception
                 Throw
@@ -1306,7 +1306,7 @@ Public Class clsWVPC
 
         Public Property UndoAction() As VMUndoAction
             Get
-                Return DirectCast(_vmVirtualMachine.UndoAction, VMUndoAction)
+                Return _vmVirtualMachine.UndoAction
             End Get
 
             Set(ByVal value As VMUndoAction)
