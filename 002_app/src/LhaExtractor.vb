@@ -1,7 +1,5 @@
 Option Strict On
 
-Imports System.Runtime.InteropServices
-
 ''' <summary>
 ''' Unlha32.dll をコントロールするためのクラス
 ''' </summary>

@@ -1,8 +1,5 @@
-Imports System.Data.OleDb
-
 Imports System.Data.SqlClient
 Imports System.Text
-Imports System.Security.Cryptography
 
 Public Class VisualBasicHelpers
 
