@@ -51,7 +51,7 @@ Public Class LhaExtractor
         If extractDir.IndexOf(" "c) > 0 Then extractDir = """" & extractDir & """"
         If extractFile.IndexOf(" "c) > 0 Then extractFile = """" & extractFile & """"
         ' No window or output buffer is passed; any nonzero result is treated as failure.
-        Dim result As Integer = Unlha(CInt(0), String.Format("x {0} {1} {2}", archiveFile, extractDir, extractFile), "", CInt(0))
+        Dim result As Integer = Unlha(0, String.Format("x {0} {1} {2}", archiveFile, extractDir, extractFile), "", 0)
         If result <> 0 Then Throw New ApplicationException("アーカイブの展開に失敗しました。")
     End Sub
 End Class

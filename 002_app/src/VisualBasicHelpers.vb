@@ -74,9 +74,9 @@ Public Class VisualBasicHelpers
 	Public Shared Function Round(ByVal value As Decimal, ByVal scale As Integer) As Decimal
 		Dim multi As Decimal = CDec(Math.Pow(10, scale))
 		If value > 0 Then ' 四捨五入
-			Return Int(CDec(value * multi + 0.5D)) / multi
+			Return Int(value * multi + 0.5D) / multi
 		Else ' 0 > VALUE > -1 でInt()に 0 を与えると -1 になる為
-			Return Fix(CDec(value * multi - 0.5D)) / multi
+			Return Fix(value * multi - 0.5D) / multi
 		End If
 	End Function
 
