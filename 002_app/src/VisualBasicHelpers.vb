@@ -476,14 +476,14 @@ Public Class VisualBasicHelpers
 		''' <returns>成功したにレコード数を返します。</returns>
 		Public Function dbBackup(strFile As String, Optional blnOw As Boolean = True) As Integer
 			Dim intRec As Integer = 0
-			Dim sqlBackup As SqlClient.SqlConnectionStringBuilder = Nothing
+			Dim dbSource As SqlClient.SqlConnectionStringBuilder = Nothing
 			Dim strDB As String
 
-			sqlBackup = New SqlClient.SqlConnectionStringBuilder()
-			sqlBackup.ConnectionString = _dbCon.ConnectionString
+			dbSource = New SqlClient.SqlConnectionStringBuilder()
+			dbSource.ConnectionString = _dbCon.ConnectionString
 
 			' The database is named by Initial Catalog, or else by the attached file's name.
-			strDB = sqlBackup("Initial Catalog").ToString()
+			strDB = dbSource("Initial Catalog").ToString()
 			If strDB = "" Then strDB = conDBname
 
 			If blnOw Then
