@@ -1,8 +1,5 @@
-Imports System.Data.OleDb
-
 Imports System.Data.SqlClient
 Imports System.Text
-Imports System.Security.Cryptography
 
 Public Class VisualBasicHelpers
 
@@ -77,9 +74,9 @@ Public Class VisualBasicHelpers
 	Public Shared Function Round(ByVal value As Decimal, ByVal scale As Integer) As Decimal
 		Dim multi As Decimal = CDec(Math.Pow(10, scale))
 		If value > 0 Then ' 四捨五入
-			Return Int(CDec(value * multi + 0.5D)) / multi
+			Return Int(value * multi + 0.5D) / multi
 		Else ' 0 > VALUE > -1 でInt()に 0 を与えると -1 になる為
-			Return Fix(CDec(value * multi - 0.5D)) / multi
+			Return Fix(value * multi - 0.5D) / multi
 		End If
 	End Function
 
@@ -479,14 +476,14 @@ Public Class VisualBasicHelpers
 		''' <returns>成功したにレコード数を返します。</returns>
 		Public Function dbBackup(strFile As String, Optional blnOw As Boolean = True) As Integer
 			Dim intRec As Integer = 0
-			Dim sqlBackup As SqlClient.SqlConnectionStringBuilder = Nothing
+			Dim dbSource As SqlClient.SqlConnectionStringBuilder = Nothing
 			Dim strDB As String
 
-			sqlBackup = New SqlClient.SqlConnectionStringBuilder()
-			sqlBackup.ConnectionString = _dbCon.ConnectionString
+			dbSource = New SqlClient.SqlConnectionStringBuilder()
+			dbSource.ConnectionString = _dbCon.ConnectionString
 
 			' The database is named by Initial Catalog, or else by the attached file's name.
-			strDB = sqlBackup("Initial Catalog").ToString()
+			strDB = dbSource("Initial Catalog").ToString()
 			If strDB = "" Then strDB = conDBname
 
 			If blnOw Then
