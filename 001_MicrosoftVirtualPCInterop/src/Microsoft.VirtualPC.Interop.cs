@@ -148,7 +148,7 @@ namespace Microsoft.VirtualPC.Interop
        // Only the first helper whose delegate equals the handler is removed, so a handler added
        // twice needs two removals. Each helper carries exactly one delegate, so helpers belonging
        // to other events leave this field null and are skipped.
-       if ((sinkHelper.m_OnServiceEventDelegate != null) && ((System.Convert.ToBoolean(sinkHelper.m_OnServiceEventDelegate.Equals(handler)))))
+       if ((sinkHelper.m_OnServiceEventDelegate != null) && (sinkHelper.m_OnServiceEventDelegate.Equals(handler)))
        {
         m_aEventSinkHelpers.RemoveAt(index);
         m_ConnectionPoint.Unadvise(sinkHelper.m_dwCookie);
@@ -226,7 +226,7 @@ namespace Microsoft.VirtualPC.Interop
       do
       {
        sinkHelper = (IVMVirtualPCEvents_SinkHelper)(m_aEventSinkHelpers[index]);
-       if ((sinkHelper.m_OnVMStateChangeDelegate != null) && ((System.Convert.ToBoolean(sinkHelper.m_OnVMStateChangeDelegate.Equals(handler)))))
+       if ((sinkHelper.m_OnVMStateChangeDelegate != null) && (sinkHelper.m_OnVMStateChangeDelegate.Equals(handler)))
        {
         m_aEventSinkHelpers.RemoveAt(index);
         m_ConnectionPoint.Unadvise(sinkHelper.m_dwCookie);
@@ -298,7 +298,7 @@ namespace Microsoft.VirtualPC.Interop
       do
       {
        sinkHelper = (IVMVirtualPCEvents_SinkHelper)(m_aEventSinkHelpers[index]);
-       if ((sinkHelper.m_OnEventLoggedDelegate != null) && ((System.Convert.ToBoolean(sinkHelper.m_OnEventLoggedDelegate.Equals(handler)))))
+       if ((sinkHelper.m_OnEventLoggedDelegate != null) && (sinkHelper.m_OnEventLoggedDelegate.Equals(handler)))
        {
         m_aEventSinkHelpers.RemoveAt(index);
         m_ConnectionPoint.Unadvise(sinkHelper.m_dwCookie);
@@ -370,7 +370,7 @@ namespace Microsoft.VirtualPC.Interop
       do
       {
        sinkHelper = (IVMVirtualPCEvents_SinkHelper)(m_aEventSinkHelpers[index]);
-       if ((sinkHelper.m_OnHeartbeatStoppedDelegate != null) && ((System.Convert.ToBoolean(sinkHelper.m_OnHeartbeatStoppedDelegate.Equals(handler)))))
+       if ((sinkHelper.m_OnHeartbeatStoppedDelegate != null) && (sinkHelper.m_OnHeartbeatStoppedDelegate.Equals(handler)))
        {
         m_aEventSinkHelpers.RemoveAt(index);
         m_ConnectionPoint.Unadvise(sinkHelper.m_dwCookie);
@@ -509,7 +509,7 @@ namespace Microsoft.VirtualPC.Interop
       do
       {
        sinkHelper = (IVMDVDDriveEvents_SinkHelper)(m_aEventSinkHelpers[index]);
-       if ((sinkHelper.m_OnMediaInsertDelegate != null) && ((System.Convert.ToBoolean(sinkHelper.m_OnMediaInsertDelegate.Equals(handler)))))
+       if ((sinkHelper.m_OnMediaInsertDelegate != null) && (sinkHelper.m_OnMediaInsertDelegate.Equals(handler)))
        {
         m_aEventSinkHelpers.RemoveAt(index);
         m_ConnectionPoint.Unadvise(sinkHelper.m_dwCookie);
@@ -581,7 +581,7 @@ namespace Microsoft.VirtualPC.Interop
       do
       {
        sinkHelper = (IVMDVDDriveEvents_SinkHelper)(m_aEventSinkHelpers[index]);
-       if ((sinkHelper.m_OnMediaEjectDelegate != null) && ((System.Convert.ToBoolean(sinkHelper.m_OnMediaEjectDelegate.Equals(handler)))))
+       if ((sinkHelper.m_OnMediaEjectDelegate != null) && (sinkHelper.m_OnMediaEjectDelegate.Equals(handler)))
        {
         m_aEventSinkHelpers.RemoveAt(index);
         m_ConnectionPoint.Unadvise(sinkHelper.m_dwCookie);
@@ -717,7 +717,7 @@ namespace Microsoft.VirtualPC.Interop
       do
       {
        sinkHelper = (IVMFloppyDriveEvents_SinkHelper)(m_aEventSinkHelpers[index]);
-       if ((sinkHelper.m_OnMediaInsertDelegate != null) && ((System.Convert.ToBoolean(sinkHelper.m_OnMediaInsertDelegate.Equals(handler)))))
+       if ((sinkHelper.m_OnMediaInsertDelegate != null) && (sinkHelper.m_OnMediaInsertDelegate.Equals(handler)))
        {
         m_aEventSinkHelpers.RemoveAt(index);
         m_ConnectionPoint.Unadvise(sinkHelper.m_dwCookie);
@@ -789,7 +789,7 @@ namespace Microsoft.VirtualPC.Interop
       do
       {
        sinkHelper = (IVMFloppyDriveEvents_SinkHelper)(m_aEventSinkHelpers[index]);
-       if ((sinkHelper.m_OnMediaEjectDelegate != null) && ((System.Convert.ToBoolean(sinkHelper.m_OnMediaEjectDelegate.Equals(handler)))))
+       if ((sinkHelper.m_OnMediaEjectDelegate != null) && (sinkHelper.m_OnMediaEjectDelegate.Equals(handler)))
        {
         m_aEventSinkHelpers.RemoveAt(index);
         m_ConnectionPoint.Unadvise(sinkHelper.m_dwCookie);
