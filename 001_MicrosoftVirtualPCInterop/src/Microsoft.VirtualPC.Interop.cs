@@ -84,7 +84,7 @@ namespace Microsoft.VirtualPC.Interop
    connectionPoint = null;
    IID_IVMVirtualPCEvents = new System.Guid(new byte[] {241, 30, 237, 239, 9, 60, 247, 65, 169, 194, 126, 41, 250, 40, 108, 157});
    ((System.Runtime.InteropServices.ComTypes.IConnectionPointContainer)(m_wkConnectionPointContainer.Target)).FindConnectionPoint(ref IID_IVMVirtualPCEvents, out connectionPoint);
-   m_ConnectionPoint = (System.Runtime.InteropServices.ComTypes.IConnectionPoint)connectionPoint;
+   m_ConnectionPoint = connectionPoint;
    m_aEventSinkHelpers = new System.Collections.ArrayList();
    return;
   }
@@ -457,7 +457,7 @@ namespace Microsoft.VirtualPC.Interop
    connectionPoint = null;
    IID_IVMDVDDriveEvents = new System.Guid(new byte[] {233, 216, 167, 194, 108, 231, 184, 78, 148, 247, 113, 165, 18, 45, 36, 155});
    ((System.Runtime.InteropServices.ComTypes.IConnectionPointContainer)(m_wkConnectionPointContainer.Target)).FindConnectionPoint(ref IID_IVMDVDDriveEvents, out connectionPoint);
-   m_ConnectionPoint = (System.Runtime.InteropServices.ComTypes.IConnectionPoint)connectionPoint;
+   m_ConnectionPoint = connectionPoint;
    m_aEventSinkHelpers = new System.Collections.ArrayList();
    return;
   }
@@ -665,7 +665,7 @@ namespace Microsoft.VirtualPC.Interop
    connectionPoint = null;
    IID_IVMFloppyDriveEvents = new System.Guid(new byte[] {1, 52, 237, 169, 9, 78, 119, 65, 134, 236, 161, 59, 249, 250, 125, 78});
    ((System.Runtime.InteropServices.ComTypes.IConnectionPointContainer)(m_wkConnectionPointContainer.Target)).FindConnectionPoint(ref IID_IVMFloppyDriveEvents, out connectionPoint);
-   m_ConnectionPoint = (System.Runtime.InteropServices.ComTypes.IConnectionPoint)connectionPoint;
+   m_ConnectionPoint = connectionPoint;
    m_aEventSinkHelpers = new System.Collections.ArrayList();
    return;
   }

@@ -167,7 +167,7 @@ namespace Microsoft.VirtualPC.Interop {
       // FindConnectionPoint reports failure as an HRESULT, which interop turns into an exception.
       // In that case m_ConnectionPoint stays null, and the next add tries Init again.
       iConnectionPointContainer.FindConnectionPoint(ref g, out iConnectionPoint);
-      m_ConnectionPoint = (global::System.Runtime.InteropServices.ComTypes.IConnectionPoint)iConnectionPoint;
+      m_ConnectionPoint = iConnectionPoint;
 
       // And create the sink helpers array.
       m_aEventSinkHelpers = new global::System.Collections.ArrayList();
