@@ -22,36 +22,28 @@ namespace Microsoft.VirtualPC.Interop
    if (m_OnServiceEventDelegate != null)
    {
     m_OnServiceEventDelegate(serviceEvent);
-    return;
    }
-   return;
   }
   public void OnVMStateChange(string vmName, VMVMState vmState)
   {
    if (m_OnVMStateChangeDelegate != null)
    {
     m_OnVMStateChangeDelegate(vmName, vmState);
-    return;
    }
-   return;
   }
   public void OnEventLogged(int eventId)
   {
    if (m_OnEventLoggedDelegate != null)
    {
     m_OnEventLoggedDelegate(eventId);
-    return;
    }
-   return;
   }
   public void OnHeartbeatStopped(string vmName)
   {
    if (m_OnHeartbeatStoppedDelegate != null)
    {
     m_OnHeartbeatStoppedDelegate(vmName);
-    return;
    }
-   return;
   }
   /// <summary>
   /// Internal, so only the event providers create helpers. They set the cookie and exactly one
@@ -64,7 +56,6 @@ namespace Microsoft.VirtualPC.Interop
    m_OnVMStateChangeDelegate = null;
    m_OnEventLoggedDelegate = null;
    m_OnHeartbeatStoppedDelegate = null;
-   return;
   }
  }
  internal sealed partial class IVMVirtualPCEvents_EventProvider : IVMVirtualPCEvents_Event, IDisposable
@@ -86,7 +77,6 @@ namespace Microsoft.VirtualPC.Interop
    ((System.Runtime.InteropServices.ComTypes.IConnectionPointContainer)(m_wkConnectionPointContainer.Target)).FindConnectionPoint(ref IID_IVMVirtualPCEvents, out connectionPoint);
    m_ConnectionPoint = connectionPoint;
    m_aEventSinkHelpers = new System.Collections.ArrayList();
-   return;
   }
   /// <summary>
   /// Each add creates a separate Advise subscription, even when the same handler is added again.
@@ -121,7 +111,6 @@ namespace Microsoft.VirtualPC.Interop
    {
     System.Threading.Monitor.Exit(this);
    }
-   return;
   }
   /// <summary>
   /// Unadvises the first matching subscription. A handler that was never added is ignored.
@@ -176,7 +165,6 @@ namespace Microsoft.VirtualPC.Interop
    {
     System.Threading.Monitor.Exit(this);
    }
-   return;
   }
   /// <summary>
   /// Same pattern as add_OnServiceEvent, with the helper carrying only the state change delegate.
@@ -203,7 +191,6 @@ namespace Microsoft.VirtualPC.Interop
    {
     System.Threading.Monitor.Exit(this);
    }
-   return;
   }
   /// <summary>
   /// Same removal rules as remove_OnServiceEvent: first match only, and the connection point is
@@ -249,7 +236,6 @@ namespace Microsoft.VirtualPC.Interop
    {
     System.Threading.Monitor.Exit(this);
    }
-   return;
   }
   /// <summary>
   /// Same pattern as add_OnServiceEvent, with the helper carrying only the logged event delegate.
@@ -276,7 +262,6 @@ namespace Microsoft.VirtualPC.Interop
    {
     System.Threading.Monitor.Exit(this);
    }
-   return;
   }
   /// <summary>
   /// Same removal rules as remove_OnServiceEvent.
@@ -321,7 +306,6 @@ namespace Microsoft.VirtualPC.Interop
    {
     System.Threading.Monitor.Exit(this);
    }
-   return;
   }
   /// <summary>
   /// Same pattern as add_OnServiceEvent, with the helper carrying only the heartbeat delegate.
@@ -348,7 +332,6 @@ namespace Microsoft.VirtualPC.Interop
    {
     System.Threading.Monitor.Exit(this);
    }
-   return;
   }
   /// <summary>
   /// Same removal rules as remove_OnServiceEvent.
@@ -393,20 +376,17 @@ namespace Microsoft.VirtualPC.Interop
    {
     System.Threading.Monitor.Exit(this);
    }
-   return;
   }
   public IVMVirtualPCEvents_EventProvider(object ConnectionPointContainer)
   {
    // The container is held weakly, so this provider does not keep the COM object alive. The cast
    // fails at construction if the object is not a connection point container.
    m_wkConnectionPointContainer = new System.WeakReference((System.Runtime.InteropServices.ComTypes.IConnectionPointContainer)ConnectionPointContainer, false);
-   return;
   }
   public void Dispose()
   {
    Finalize();
    System.GC.SuppressFinalize(this);
-   return;
   }
  }
  /// <summary>
@@ -424,25 +404,20 @@ namespace Microsoft.VirtualPC.Interop
    if (m_OnMediaInsertDelegate != null)
    {
     m_OnMediaInsertDelegate(mediaPath);
-    return;
    }
-   return;
   }
   public void OnMediaEject(string mediaPath)
   {
    if (m_OnMediaEjectDelegate != null)
    {
     m_OnMediaEjectDelegate(mediaPath);
-    return;
    }
-   return;
   }
   internal IVMDVDDriveEvents_SinkHelper()
   {
    m_dwCookie = 0;
    m_OnMediaInsertDelegate = null;
    m_OnMediaEjectDelegate = null;
-   return;
   }
  }
  internal sealed partial class IVMDVDDriveEvents_EventProvider : IVMDVDDriveEvents_Event, IDisposable
@@ -459,7 +434,6 @@ namespace Microsoft.VirtualPC.Interop
    ((System.Runtime.InteropServices.ComTypes.IConnectionPointContainer)(m_wkConnectionPointContainer.Target)).FindConnectionPoint(ref IID_IVMDVDDriveEvents, out connectionPoint);
    m_ConnectionPoint = connectionPoint;
    m_aEventSinkHelpers = new System.Collections.ArrayList();
-   return;
   }
   /// <summary>
   /// Each call adds its own Advise subscription, and the first add runs Init.
@@ -486,7 +460,6 @@ namespace Microsoft.VirtualPC.Interop
    {
     System.Threading.Monitor.Exit(this);
    }
-   return;
   }
   /// <summary>
   /// Removes only the first matching insert subscription. When that was the last helper, the
@@ -532,7 +505,6 @@ namespace Microsoft.VirtualPC.Interop
    {
     System.Threading.Monitor.Exit(this);
    }
-   return;
   }
   /// <summary>
   /// Same as add_OnMediaInsert, but the helper carries only the eject delegate.
@@ -559,7 +531,6 @@ namespace Microsoft.VirtualPC.Interop
    {
     System.Threading.Monitor.Exit(this);
    }
-   return;
   }
   /// <summary>
   /// Same removal rules as remove_OnMediaInsert.
@@ -604,18 +575,15 @@ namespace Microsoft.VirtualPC.Interop
    {
     System.Threading.Monitor.Exit(this);
    }
-   return;
   }
   public IVMDVDDriveEvents_EventProvider(object ConnectionPointContainer)
   {
    m_wkConnectionPointContainer = new System.WeakReference((System.Runtime.InteropServices.ComTypes.IConnectionPointContainer)ConnectionPointContainer, false);
-   return;
   }
   public void Dispose()
   {
    Finalize();
    System.GC.SuppressFinalize(this);
-   return;
   }
  }
  /// <summary>
@@ -632,25 +600,20 @@ namespace Microsoft.VirtualPC.Interop
    if (m_OnMediaInsertDelegate != null)
    {
     m_OnMediaInsertDelegate(mediaPath);
-    return;
    }
-   return;
   }
   public void OnMediaEject(string mediaPath)
   {
    if (m_OnMediaEjectDelegate != null)
    {
     m_OnMediaEjectDelegate(mediaPath);
-    return;
    }
-   return;
   }
   internal IVMFloppyDriveEvents_SinkHelper()
   {
    m_dwCookie = 0;
    m_OnMediaInsertDelegate = null;
    m_OnMediaEjectDelegate = null;
-   return;
   }
  }
  internal sealed partial class IVMFloppyDriveEvents_EventProvider : IVMFloppyDriveEvents_Event, IDisposable
@@ -667,7 +630,6 @@ namespace Microsoft.VirtualPC.Interop
    ((System.Runtime.InteropServices.ComTypes.IConnectionPointContainer)(m_wkConnectionPointContainer.Target)).FindConnectionPoint(ref IID_IVMFloppyDriveEvents, out connectionPoint);
    m_ConnectionPoint = connectionPoint;
    m_aEventSinkHelpers = new System.Collections.ArrayList();
-   return;
   }
   /// <summary>
   /// Each call adds its own Advise subscription, and the first add runs Init.
@@ -694,7 +656,6 @@ namespace Microsoft.VirtualPC.Interop
    {
     System.Threading.Monitor.Exit(this);
    }
-   return;
   }
   /// <summary>
   /// Removes only the first matching subscription. When that was the last helper, the connection
@@ -740,7 +701,6 @@ namespace Microsoft.VirtualPC.Interop
    {
     System.Threading.Monitor.Exit(this);
    }
-   return;
   }
   /// <summary>
   /// Same as add_OnMediaInsert, but the helper carries only the eject delegate.
@@ -767,7 +727,6 @@ namespace Microsoft.VirtualPC.Interop
    {
     System.Threading.Monitor.Exit(this);
    }
-   return;
   }
   /// <summary>
   /// Same removal rules as remove_OnMediaInsert.
@@ -812,18 +771,15 @@ namespace Microsoft.VirtualPC.Interop
    {
     System.Threading.Monitor.Exit(this);
    }
-   return;
   }
   public IVMFloppyDriveEvents_EventProvider(object ConnectionPointContainer)
   {
    m_wkConnectionPointContainer = new System.WeakReference((System.Runtime.InteropServices.ComTypes.IConnectionPointContainer)ConnectionPointContainer, false);
-   return;
   }
   public void Dispose()
   {
    Finalize();
    System.GC.SuppressFinalize(this);
-   return;
   }
  }
  /// <summary>
