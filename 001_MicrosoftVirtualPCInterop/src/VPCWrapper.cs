@@ -159,14 +159,14 @@ namespace Microsoft.VirtualPC.Interop {
       global::System.Runtime.InteropServices.ComTypes.IConnectionPointContainer iConnectionPointContainer = (global::System.Runtime.InteropServices.ComTypes.IConnectionPointContainer)m_wkConnectionPointContainer.Target;
 
       // Find the right connection point.
-      global::System.Guid g;
+      global::System.Guid IID_IVMVirtualMachineEvents;
       global::System.Runtime.InteropServices.ComTypes.IConnectionPoint iConnectionPoint = null;
       // This is the interface ID of the event source interface being subscribed to. It must match
       // the IID the COM object exposes, or FindConnectionPoint finds no connection point.
-      g = new global::System.Guid(new byte[16] {0x60, 0xf5, 0x84, 0x9d, 0x67, 0xbb, 0x61, 0x49, 0xbd, 0x12, 0xa4, 0xda, 0x78, 0x0c, 0x67, 0xe4});
+      IID_IVMVirtualMachineEvents = new global::System.Guid(new byte[16] {0x60, 0xf5, 0x84, 0x9d, 0x67, 0xbb, 0x61, 0x49, 0xbd, 0x12, 0xa4, 0xda, 0x78, 0x0c, 0x67, 0xe4});
       // FindConnectionPoint reports failure as an HRESULT, which interop turns into an exception.
       // In that case m_ConnectionPoint stays null, and the next add tries Init again.
-      iConnectionPointContainer.FindConnectionPoint(ref g, out iConnectionPoint);
+      iConnectionPointContainer.FindConnectionPoint(ref IID_IVMVirtualMachineEvents, out iConnectionPoint);
       m_ConnectionPoint = iConnectionPoint;
 
       // And create the sink helpers array.
