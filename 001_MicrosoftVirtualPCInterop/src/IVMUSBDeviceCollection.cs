@@ -47,6 +47,6 @@ namespace Microsoft.VirtualPC.Interop
 		[DispId(-4)]
 		[TypeLibFunc(TypeLibFuncFlags.FRestricted)]
 		[return: MarshalAs(UnmanagedType.CustomMarshaler, MarshalTypeRef = typeof(EnumeratorToEnumVariantMarshaler))]
-		IEnumerator GetEnumerator();
+		new IEnumerator GetEnumerator();
 	}
 }

@@ -45,6 +45,6 @@ namespace Microsoft.VirtualPC.Interop
 		[TypeLibFunc(TypeLibFuncFlags.FRestricted)]
 		[DispId(-4)]
 		[return: MarshalAs(UnmanagedType.CustomMarshaler, MarshalTypeRef = typeof(EnumeratorToEnumVariantMarshaler))]
-		IEnumerator GetEnumerator();
+		new IEnumerator GetEnumerator();
 	}
 }

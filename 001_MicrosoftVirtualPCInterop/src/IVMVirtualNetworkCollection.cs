@@ -44,6 +44,6 @@ namespace Microsoft.VirtualPC.Interop
 		[TypeLibFunc(TypeLibFuncFlags.FRestricted)]
 		[MethodImpl(MethodImplOptions.InternalCall)]
 		[return: MarshalAs(UnmanagedType.CustomMarshaler, MarshalTypeRef = typeof(EnumeratorToEnumVariantMarshaler))]
-		IEnumerator GetEnumerator();
+		new IEnumerator GetEnumerator();
 	}
 }
