@@ -22,36 +22,28 @@ namespace Microsoft.VirtualPC.Interop
    if (m_OnServiceEventDelegate != null)
    {
     m_OnServiceEventDelegate(serviceEvent);
-    return;
    }
-   return;
   }
   public void OnVMStateChange(string vmName, VMVMState vmState)
   {
    if (m_OnVMStateChangeDelegate != null)
    {
     m_OnVMStateChangeDelegate(vmName, vmState);
-    return;
    }
-   return;
   }
   public void OnEventLogged(int eventId)
   {
    if (m_OnEventLoggedDelegate != null)
    {
     m_OnEventLoggedDelegate(eventId);
-    return;
    }
-   return;
   }
   public void OnHeartbeatStopped(string vmName)
   {
    if (m_OnHeartbeatStoppedDelegate != null)
    {
     m_OnHeartbeatStoppedDelegate(vmName);
-    return;
    }
-   return;
   }
   /// <summary>
   /// Internal, so only the event providers create helpers. They set the cookie and exactly one
@@ -64,7 +56,6 @@ namespace Microsoft.VirtualPC.Interop
    m_OnVMStateChangeDelegate = null;
    m_OnEventLoggedDelegate = null;
    m_OnHeartbeatStoppedDelegate = null;
-   return;
   }
  }
  internal sealed partial class IVMVirtualPCEvents_EventProvider : IVMVirtualPCEvents_Event, IDisposable
@@ -84,9 +75,8 @@ namespace Microsoft.VirtualPC.Interop
    connectionPoint = null;
    IID_IVMVirtualPCEvents = new System.Guid(new byte[] {241, 30, 237, 239, 9, 60, 247, 65, 169, 194, 126, 41, 250, 40, 108, 157});
    ((System.Runtime.InteropServices.ComTypes.IConnectionPointContainer)(m_wkConnectionPointContainer.Target)).FindConnectionPoint(ref IID_IVMVirtualPCEvents, out connectionPoint);
-   m_ConnectionPoint = (System.Runtime.InteropServices.ComTypes.IConnectionPoint)connectionPoint;
+   m_ConnectionPoint = connectionPoint;
    m_aEventSinkHelpers = new System.Collections.ArrayList();
-   return;
   }
   /// <summary>
   /// Each add creates a separate Advise subscription, even when the same handler is added again.
@@ -121,7 +111,6 @@ namespace Microsoft.VirtualPC.Interop
    {
     System.Threading.Monitor.Exit(this);
    }
-   return;
   }
   /// <summary>
   /// Unadvises the first matching subscription. A handler that was never added is ignored.
@@ -148,7 +137,7 @@ namespace Microsoft.VirtualPC.Interop
        // Only the first helper whose delegate equals the handler is removed, so a handler added
        // twice needs two removals. Each helper carries exactly one delegate, so helpers belonging
        // to other events leave this field null and are skipped.
-       if ((sinkHelper.m_OnServiceEventDelegate != null) && ((System.Convert.ToBoolean(sinkHelper.m_OnServiceEventDelegate.Equals(handler)))))
+       if ((sinkHelper.m_OnServiceEventDelegate != null) && (sinkHelper.m_OnServiceEventDelegate.Equals(handler)))
        {
         m_aEventSinkHelpers.RemoveAt(index);
         m_ConnectionPoint.Unadvise(sinkHelper.m_dwCookie);
@@ -176,7 +165,6 @@ namespace Microsoft.VirtualPC.Interop
    {
     System.Threading.Monitor.Exit(this);
    }
-   return;
   }
   /// <summary>
   /// Same pattern as add_OnServiceEvent, with the helper carrying only the state change delegate.
@@ -203,7 +191,6 @@ namespace Microsoft.VirtualPC.Interop
    {
     System.Threading.Monitor.Exit(this);
    }
-   return;
   }
   /// <summary>
   /// Same removal rules as remove_OnServiceEvent: first match only, and the connection point is
@@ -226,7 +213,7 @@ namespace Microsoft.VirtualPC.Interop
       do
       {
        sinkHelper = (IVMVirtualPCEvents_SinkHelper)(m_aEventSinkHelpers[index]);
-       if ((sinkHelper.m_OnVMStateChangeDelegate != null) && ((System.Convert.ToBoolean(sinkHelper.m_OnVMStateChangeDelegate.Equals(handler)))))
+       if ((sinkHelper.m_OnVMStateChangeDelegate != null) && (sinkHelper.m_OnVMStateChangeDelegate.Equals(handler)))
        {
         m_aEventSinkHelpers.RemoveAt(index);
         m_ConnectionPoint.Unadvise(sinkHelper.m_dwCookie);
@@ -249,7 +236,6 @@ namespace Microsoft.VirtualPC.Interop
    {
     System.Threading.Monitor.Exit(this);
    }
-   return;
   }
   /// <summary>
   /// Same pattern as add_OnServiceEvent, with the helper carrying only the logged event delegate.
@@ -276,7 +262,6 @@ namespace Microsoft.VirtualPC.Interop
    {
     System.Threading.Monitor.Exit(this);
    }
-   return;
   }
   /// <summary>
   /// Same removal rules as remove_OnServiceEvent.
@@ -298,7 +283,7 @@ namespace Microsoft.VirtualPC.Interop
       do
       {
        sinkHelper = (IVMVirtualPCEvents_SinkHelper)(m_aEventSinkHelpers[index]);
-       if ((sinkHelper.m_OnEventLoggedDelegate != null) && ((System.Convert.ToBoolean(sinkHelper.m_OnEventLoggedDelegate.Equals(handler)))))
+       if ((sinkHelper.m_OnEventLoggedDelegate != null) && (sinkHelper.m_OnEventLoggedDelegate.Equals(handler)))
        {
         m_aEventSinkHelpers.RemoveAt(index);
         m_ConnectionPoint.Unadvise(sinkHelper.m_dwCookie);
@@ -321,7 +306,6 @@ namespace Microsoft.VirtualPC.Interop
    {
     System.Threading.Monitor.Exit(this);
    }
-   return;
   }
   /// <summary>
   /// Same pattern as add_OnServiceEvent, with the helper carrying only the heartbeat delegate.
@@ -348,7 +332,6 @@ namespace Microsoft.VirtualPC.Interop
    {
     System.Threading.Monitor.Exit(this);
    }
-   return;
   }
   /// <summary>
   /// Same removal rules as remove_OnServiceEvent.
@@ -370,7 +353,7 @@ namespace Microsoft.VirtualPC.Interop
       do
       {
        sinkHelper = (IVMVirtualPCEvents_SinkHelper)(m_aEventSinkHelpers[index]);
-       if ((sinkHelper.m_OnHeartbeatStoppedDelegate != null) && ((System.Convert.ToBoolean(sinkHelper.m_OnHeartbeatStoppedDelegate.Equals(handler)))))
+       if ((sinkHelper.m_OnHeartbeatStoppedDelegate != null) && (sinkHelper.m_OnHeartbeatStoppedDelegate.Equals(handler)))
        {
         m_aEventSinkHelpers.RemoveAt(index);
         m_ConnectionPoint.Unadvise(sinkHelper.m_dwCookie);
@@ -393,20 +376,17 @@ namespace Microsoft.VirtualPC.Interop
    {
     System.Threading.Monitor.Exit(this);
    }
-   return;
   }
   public IVMVirtualPCEvents_EventProvider(object ConnectionPointContainer)
   {
    // The container is held weakly, so this provider does not keep the COM object alive. The cast
    // fails at construction if the object is not a connection point container.
    m_wkConnectionPointContainer = new System.WeakReference((System.Runtime.InteropServices.ComTypes.IConnectionPointContainer)ConnectionPointContainer, false);
-   return;
   }
   public void Dispose()
   {
    Finalize();
    System.GC.SuppressFinalize(this);
-   return;
   }
  }
  /// <summary>
@@ -424,25 +404,20 @@ namespace Microsoft.VirtualPC.Interop
    if (m_OnMediaInsertDelegate != null)
    {
     m_OnMediaInsertDelegate(mediaPath);
-    return;
    }
-   return;
   }
   public void OnMediaEject(string mediaPath)
   {
    if (m_OnMediaEjectDelegate != null)
    {
     m_OnMediaEjectDelegate(mediaPath);
-    return;
    }
-   return;
   }
   internal IVMDVDDriveEvents_SinkHelper()
   {
    m_dwCookie = 0;
    m_OnMediaInsertDelegate = null;
    m_OnMediaEjectDelegate = null;
-   return;
   }
  }
  internal sealed partial class IVMDVDDriveEvents_EventProvider : IVMDVDDriveEvents_Event, IDisposable
@@ -457,9 +432,8 @@ namespace Microsoft.VirtualPC.Interop
    connectionPoint = null;
    IID_IVMDVDDriveEvents = new System.Guid(new byte[] {233, 216, 167, 194, 108, 231, 184, 78, 148, 247, 113, 165, 18, 45, 36, 155});
    ((System.Runtime.InteropServices.ComTypes.IConnectionPointContainer)(m_wkConnectionPointContainer.Target)).FindConnectionPoint(ref IID_IVMDVDDriveEvents, out connectionPoint);
-   m_ConnectionPoint = (System.Runtime.InteropServices.ComTypes.IConnectionPoint)connectionPoint;
+   m_ConnectionPoint = connectionPoint;
    m_aEventSinkHelpers = new System.Collections.ArrayList();
-   return;
   }
   /// <summary>
   /// Each call adds its own Advise subscription, and the first add runs Init.
@@ -486,7 +460,6 @@ namespace Microsoft.VirtualPC.Interop
    {
     System.Threading.Monitor.Exit(this);
    }
-   return;
   }
   /// <summary>
   /// Removes only the first matching insert subscription. When that was the last helper, the
@@ -509,7 +482,7 @@ namespace Microsoft.VirtualPC.Interop
       do
       {
        sinkHelper = (IVMDVDDriveEvents_SinkHelper)(m_aEventSinkHelpers[index]);
-       if ((sinkHelper.m_OnMediaInsertDelegate != null) && ((System.Convert.ToBoolean(sinkHelper.m_OnMediaInsertDelegate.Equals(handler)))))
+       if ((sinkHelper.m_OnMediaInsertDelegate != null) && (sinkHelper.m_OnMediaInsertDelegate.Equals(handler)))
        {
         m_aEventSinkHelpers.RemoveAt(index);
         m_ConnectionPoint.Unadvise(sinkHelper.m_dwCookie);
@@ -532,7 +505,6 @@ namespace Microsoft.VirtualPC.Interop
    {
     System.Threading.Monitor.Exit(this);
    }
-   return;
   }
   /// <summary>
   /// Same as add_OnMediaInsert, but the helper carries only the eject delegate.
@@ -559,7 +531,6 @@ namespace Microsoft.VirtualPC.Interop
    {
     System.Threading.Monitor.Exit(this);
    }
-   return;
   }
   /// <summary>
   /// Same removal rules as remove_OnMediaInsert.
@@ -581,7 +552,7 @@ namespace Microsoft.VirtualPC.Interop
       do
       {
        sinkHelper = (IVMDVDDriveEvents_SinkHelper)(m_aEventSinkHelpers[index]);
-       if ((sinkHelper.m_OnMediaEjectDelegate != null) && ((System.Convert.ToBoolean(sinkHelper.m_OnMediaEjectDelegate.Equals(handler)))))
+       if ((sinkHelper.m_OnMediaEjectDelegate != null) && (sinkHelper.m_OnMediaEjectDelegate.Equals(handler)))
        {
         m_aEventSinkHelpers.RemoveAt(index);
         m_ConnectionPoint.Unadvise(sinkHelper.m_dwCookie);
@@ -604,18 +575,15 @@ namespace Microsoft.VirtualPC.Interop
    {
     System.Threading.Monitor.Exit(this);
    }
-   return;
   }
   public IVMDVDDriveEvents_EventProvider(object ConnectionPointContainer)
   {
    m_wkConnectionPointContainer = new System.WeakReference((System.Runtime.InteropServices.ComTypes.IConnectionPointContainer)ConnectionPointContainer, false);
-   return;
   }
   public void Dispose()
   {
    Finalize();
    System.GC.SuppressFinalize(this);
-   return;
   }
  }
  /// <summary>
@@ -632,25 +600,20 @@ namespace Microsoft.VirtualPC.Interop
    if (m_OnMediaInsertDelegate != null)
    {
     m_OnMediaInsertDelegate(mediaPath);
-    return;
    }
-   return;
   }
   public void OnMediaEject(string mediaPath)
   {
    if (m_OnMediaEjectDelegate != null)
    {
     m_OnMediaEjectDelegate(mediaPath);
-    return;
    }
-   return;
   }
   internal IVMFloppyDriveEvents_SinkHelper()
   {
    m_dwCookie = 0;
    m_OnMediaInsertDelegate = null;
    m_OnMediaEjectDelegate = null;
-   return;
   }
  }
  internal sealed partial class IVMFloppyDriveEvents_EventProvider : IVMFloppyDriveEvents_Event, IDisposable
@@ -665,9 +628,8 @@ namespace Microsoft.VirtualPC.Interop
    connectionPoint = null;
    IID_IVMFloppyDriveEvents = new System.Guid(new byte[] {1, 52, 237, 169, 9, 78, 119, 65, 134, 236, 161, 59, 249, 250, 125, 78});
    ((System.Runtime.InteropServices.ComTypes.IConnectionPointContainer)(m_wkConnectionPointContainer.Target)).FindConnectionPoint(ref IID_IVMFloppyDriveEvents, out connectionPoint);
-   m_ConnectionPoint = (System.Runtime.InteropServices.ComTypes.IConnectionPoint)connectionPoint;
+   m_ConnectionPoint = connectionPoint;
    m_aEventSinkHelpers = new System.Collections.ArrayList();
-   return;
   }
   /// <summary>
   /// Each call adds its own Advise subscription, and the first add runs Init.
@@ -694,7 +656,6 @@ namespace Microsoft.VirtualPC.Interop
    {
     System.Threading.Monitor.Exit(this);
    }
-   return;
   }
   /// <summary>
   /// Removes only the first matching subscription. When that was the last helper, the connection
@@ -717,7 +678,7 @@ namespace Microsoft.VirtualPC.Interop
       do
       {
        sinkHelper = (IVMFloppyDriveEvents_SinkHelper)(m_aEventSinkHelpers[index]);
-       if ((sinkHelper.m_OnMediaInsertDelegate != null) && ((System.Convert.ToBoolean(sinkHelper.m_OnMediaInsertDelegate.Equals(handler)))))
+       if ((sinkHelper.m_OnMediaInsertDelegate != null) && (sinkHelper.m_OnMediaInsertDelegate.Equals(handler)))
        {
         m_aEventSinkHelpers.RemoveAt(index);
         m_ConnectionPoint.Unadvise(sinkHelper.m_dwCookie);
@@ -740,7 +701,6 @@ namespace Microsoft.VirtualPC.Interop
    {
     System.Threading.Monitor.Exit(this);
    }
-   return;
   }
   /// <summary>
   /// Same as add_OnMediaInsert, but the helper carries only the eject delegate.
@@ -767,7 +727,6 @@ namespace Microsoft.VirtualPC.Interop
    {
     System.Threading.Monitor.Exit(this);
    }
-   return;
   }
   /// <summary>
   /// Same removal rules as remove_OnMediaInsert.
@@ -789,7 +748,7 @@ namespace Microsoft.VirtualPC.Interop
       do
       {
        sinkHelper = (IVMFloppyDriveEvents_SinkHelper)(m_aEventSinkHelpers[index]);
-       if ((sinkHelper.m_OnMediaEjectDelegate != null) && ((System.Convert.ToBoolean(sinkHelper.m_OnMediaEjectDelegate.Equals(handler)))))
+       if ((sinkHelper.m_OnMediaEjectDelegate != null) && (sinkHelper.m_OnMediaEjectDelegate.Equals(handler)))
        {
         m_aEventSinkHelpers.RemoveAt(index);
         m_ConnectionPoint.Unadvise(sinkHelper.m_dwCookie);
@@ -812,18 +771,15 @@ namespace Microsoft.VirtualPC.Interop
    {
     System.Threading.Monitor.Exit(this);
    }
-   return;
   }
   public IVMFloppyDriveEvents_EventProvider(object ConnectionPointContainer)
   {
    m_wkConnectionPointContainer = new System.WeakReference((System.Runtime.InteropServices.ComTypes.IConnectionPointContainer)ConnectionPointContainer, false);
-   return;
   }
   public void Dispose()
   {
    Finalize();
    System.GC.SuppressFinalize(this);
-   return;
   }
  }
  /// <summary>
