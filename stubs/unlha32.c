@@ -1,5 +1,5 @@
 /* Stand-in for Unlha32.dll (the Windows LHA archive library) on Linux, for LhaExtractor in
- * 002_app/src: UnlhaGetVersion, UnlhaGetRunning, UnlhaCheckArchive and Unlha with the command
+ * VisualBasicHelpers: UnlhaGetVersion, UnlhaGetRunning, UnlhaCheckArchive and Unlha with the command
  * "x archive folder\ file" (file may be a wildcard such as *). The archive work is done by
  * Debian's liblhasa. Built as libunlha32.so, the name Mono probes beside the assembly for
  * DllImport "unlha32". Windows backslashes in paths are turned into '/'. */

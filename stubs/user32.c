@@ -1,4 +1,4 @@
-/* Stand-in for USER32.DLL's system menu calls on Linux, for clsWin32API in 002_app/src:
+/* Stand-in for USER32.DLL's system menu calls on Linux, for clsWin32API in VisualBasicHelpers:
  * GetSystemMenu and RemoveMenu (by command only), on per-window menus kept in memory in a small
  * table keyed by window handle; nothing is drawn. Built as libUSER32.DLL.so, a name Mono probes
  * beside the assembly for DllImport "USER32.DLL". */
